@@ -235,10 +235,10 @@ Partial Public Class Animador3D
             Dim TransImg As Single
             ' Any value not listed leaves TransImg at 0, which draws the image fully transparent.
             Select Case Vista.TransparenciaImagen
-                Case EnumTransparenciaImagen.D_25 : TransImg = 0.25
-                Case EnumTransparenciaImagen.N_00 : TransImg = 1
-                Case EnumTransparenciaImagen.D_50 : TransImg = 0.5
-                Case EnumTransparenciaImagen.D_75 : TransImg = 0.75
+                Case EnumTransparenciaImagen.Fuerte : TransImg = 0.25
+                Case EnumTransparenciaImagen.Ninguna : TransImg = 1
+                Case EnumTransparenciaImagen.Normal : TransImg = 0.5
+                Case EnumTransparenciaImagen.Suave : TransImg = 0.75
             End Select
 
             ' One scale is applied to the image, so the three axis zooms are averaged.

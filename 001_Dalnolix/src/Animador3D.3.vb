@@ -169,8 +169,8 @@ Partial Public Class Animador3D
                 G.DrawLine(LapizEstatico, PuntoEstaticoA, PuntoEstaticoB)
             End If
             If Animando Then
-                PuntoRelativoA = VinculoP.PuntoA.Item(T00)
-                PuntoRelativoB = VinculoP.PuntoB.Item(T00)
+                PuntoRelativoA = VinculoP.PuntoA.DeltaDinamico(T00)
+                PuntoRelativoB = VinculoP.PuntoB.DeltaDinamico(T00)
                 ' The animated end position is the static position plus that point's displacement
                 ' at frame T00.
                 G.DrawLine(LapizAnimado, PuntoEstaticoA.X + PuntoRelativoA.X, PuntoEstaticoA.Y + PuntoRelativoA.Y, PuntoEstaticoB.X + PuntoRelativoB.X, PuntoEstaticoB.Y + PuntoRelativoB.Y)

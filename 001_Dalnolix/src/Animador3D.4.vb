@@ -302,6 +302,67 @@ Inherits GraficadorBase
 
     End Sub
 
+    ''' <summary>
+    ''' While a left press on empty canvas is held, the rubber band between the press and the mouse
+    ''' selects the points inside it, added to those held before a Shift press. While a move is
+    ''' held, every moved point goes to its start position plus the displacement of the reference
+    ''' point along the axis nearest the mouse.
+    ''' </summary>
+    Private Sub MouseMoveSeleccionando(ByVal e As System.Windows.Forms.MouseEventArgs)
+
+        If Animando Then Exit Sub
+
+        If V2_Seleccionando Then
+
+            V2_RecSeleccionando = New Rectangle(Min(V2_PosClicX, e.X), Min(V2_PosClicY, e.Y), _
+                Abs(e.X - V2_PosClicX), Abs(e.Y - V2_PosClicY))
+
+            BeginUpdate()
+            PuntosSeleccionados.Clear()
+            For Each P As ClsPuntoPantalla In V2_PuntosSeleccionadosAnteriores
+                PuntosSeleccionados.Add(P)
+            Next
+            ' The rectangle is in control coordinates less the pan offset, as the click was.
+            Dim Rec As RectangleF = V2_RecSeleccionando
+            For Each P As ClsPuntoPantalla In Figura.PuntosPantalla
+                If Rec.Contains(Width/2 + P.PuntoEstatico.X, Height/2 - P.PuntoEstatico.Y) _
+                    AndAlso Not PuntosSeleccionados.Contains(P) Then
+                    PuntosSeleccionados.Add(P)
+                End If
+            Next
+            If PuntosSeleccionados.Count = 0 Then
+                PuntoSeleccionado = Nothing
+            ElseIf Not PuntosSeleccionados.Contains(PuntoSeleccionado) Then
+                PuntoSeleccionado = PuntosSeleccionados(0)
+            End If
+            EndUpdate()
+
+        ElseIf V2_Moviendo Then
+
+            ' The move event that follows the press itself does not start a move.
+            V2_CantEventosMove += 1
+            If V2_CantEventosMove < 2 Then Exit Sub
+            V2_MovimientoIniciado = True
+
+            Dim Alineado As ClsPuntoAlineado = GetCoordenadaAlineada(V2_PuntoRefParaMov, e.X - Width/2, Height/2 - e.Y)
+            If Alineado Is Nothing Then Exit Sub
+
+            Dim DX As Single = Alineado.PuntoMouse.Punto.X - V2_PuntoRefParaMov.Punto.X
+            Dim DY As Single = Alineado.PuntoMouse.Punto.Y - V2_PuntoRefParaMov.Punto.Y
+            Dim DZ As Single = Alineado.PuntoMouse.Punto.Z - V2_PuntoRefParaMov.Punto.Z
+
+            BeginUpdate()
+            For i As Integer = 0 To V2_PuntosSeleccionadosMovidos.Count - 1
+                V2_PuntosSeleccionadosMovidos(i).Punto.X = ValidarCoordenadasPunto(V2_PuntosSeleccionadosBackUp(i).Punto.X + DX)
+                V2_PuntosSeleccionadosMovidos(i).Punto.Y = ValidarCoordenadasPunto(V2_PuntosSeleccionadosBackUp(i).Punto.Y + DY)
+                V2_PuntosSeleccionadosMovidos(i).Punto.Z = ValidarCoordenadasPunto(V2_PuntosSeleccionadosBackUp(i).Punto.Z + DZ)
+            Next
+            EndUpdate()
+
+        End If
+
+    End Sub
+
     Private Sub MouseMoveDibujando(ByVal e As System.Windows.Forms.MouseEventArgs)
 
         V2_PosMouseY = e.Y

@@ -562,7 +562,7 @@ Partial Public Class Animador3D
 
     End Sub
     Private Sub CrearCubo()
-
+        AgregarCubo()
     End Sub
 
 #End Region

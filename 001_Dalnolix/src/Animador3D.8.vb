@@ -461,11 +461,11 @@ Partial Public Class Animador3D
     Private Sub CargarUnidades()
         Dim u As String = GetSetting("MAINTraqODS", "Unidades", "Amplitud", "mils")
         ' Only the exact text "mils", also the default when nothing is stored, selects
-        ' Amplitud; any other stored text selects Decibeles.
+        ' mils; any other stored text selects µm.
         If u = "mils" Then
-            Vista.Unidad = MAINTraqODS.Entity.EnumUnidadMedicion.Amplitud
+            Vista.Unidad = MAINTraqODS.Entity.EnumUnidadMedicion.mils
         Else
-            Vista.Unidad = MAINTraqODS.Entity.EnumUnidadMedicion.Decibeles
+            Vista.Unidad = MAINTraqODS.Entity.EnumUnidadMedicion.µm
         End If
     End Sub
     Private Sub GuardarUnidades()

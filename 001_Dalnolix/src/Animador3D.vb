@@ -110,7 +110,6 @@ Partial Public Class Animador3D
 
     Private T00 As Integer = 0
 
-    Const MAX As Integer = 50000
     Const AMP_DIN_MAX As Integer = 1000
 
 #End Region
@@ -204,11 +203,11 @@ Partial Public Class Animador3D
     Public Event OnNameFiguraChanges As OnNameFiguraChangesEventHandler
 
     ''' <summary>
-    ''' A private event can be raised and handled only inside this class.
+    ''' Raised around the reading of a figure; the main window shows the wait cursor meanwhile.
     ''' </summary>
-    Private Event OnFinishReading As OnFinishReadingEventHandler
+    Public Event OnFinishReading As OnFinishReadingEventHandler
 
-    Private Event OnStartReading As OnStartReadingEventHandler
+    Public Event OnStartReading As OnStartReadingEventHandler
 
     Public Event OnImagenChanges As OnImagenChangesEventHandler
 

@@ -517,7 +517,7 @@ Friend Class FiguraODSPresentacion
             ' GetFigure.
             Vista.SetEjesImagen(ImagenTita, ImagenPhi)
             _HayCambios = False
-            ' Only a clean read (ResultadoLectura.OK) makes EsFiguraNueva False. A failed or
+            ' Only a clean read (ResultadoLectura.Ok) makes EsFiguraNueva False. A failed or
             ' partial read keeps it True.
             _EsFiguraNueva = True
             ' OnFinishReadingPri fires before the fit and OnFinishReading after it. Messages come
@@ -528,15 +528,15 @@ Friend Class FiguraODSPresentacion
             RaiseEvent OnFinishReading()
 
             Select Case resultado
-                Case ResultadoLectura.ArchivoCorresponde2DVersionNueva
+                Case ResultadoLectura.ArchivoMasNuevo
                     MsgBox("El archivo seleccionado corresponde a una nueva version de MAINTRAQ ODS." & vbNewLine & vbNewLine & "Instale la útlima versión disponible para abrirlo", MsgBoxStyle.Exclamation, "MAINTraq ODS")
-                Case ResultadoLectura.ArchivoNoCorresponde2D
+                Case ResultadoLectura.ErrorArchivo
                     MsgBox("El archivo seleccionado no corresponde a MAINTraq ODS", MsgBoxStyle.Exclamation, "MAINTraq ODS")
-                Case ResultadoLectura.ErrorDetectadoPuntoVinculo
+                Case ResultadoLectura.ErrorDatos
                     MsgBox("Se produjo un error al leer los datos del punto/vinculo", MsgBoxStyle.Exclamation, "MAINTraq ODS")
-                Case ResultadoLectura.Error
+                Case ResultadoLectura.ErrorLectura
                     MsgBox("Se produjo un error al leer el archivo", MsgBoxStyle.Exclamation, "MAINTraq ODS")
-                Case ResultadoLectura.OK
+                Case ResultadoLectura.Ok
                     _EsFiguraNueva = False
                 Case Else
             End Select
@@ -569,15 +569,15 @@ Friend Class FiguraODSPresentacion
         Autoescalar(True)
         RaiseEvent OnFinishReading()
         Select Case resultado
-            Case ResultadoLectura.ArchivoCorresponde2DVersionNueva
+            Case ResultadoLectura.ArchivoMasNuevo
                 MsgBox("El archivo seleccionado corresponde a una nueva version de MAINTRAQ ODS." & vbNewLine & vbNewLine & "Instale la útlima versión disponible para abrirlo", MsgBoxStyle.Exclamation, "MAINTraq ODS")
-            Case ResultadoLectura.ArchivoNoCorresponde2D
+            Case ResultadoLectura.ErrorArchivo
                 MsgBox("El archivo seleccionado no corresponde a MAINTraq ODS", MsgBoxStyle.Exclamation, "MAINTraq ODS")
-            Case ResultadoLectura.ErrorDetectadoPuntoVinculo
+            Case ResultadoLectura.ErrorDatos
                 MsgBox("Se produjo un error al leer los datos del punto/vinculo", MsgBoxStyle.Exclamation, "MAINTraq ODS")
-            Case ResultadoLectura.Error
+            Case ResultadoLectura.ErrorLectura
                 MsgBox("Se produjo un error al leer el archivo", MsgBoxStyle.Exclamation, "MAINTraq ODS")
-            Case ResultadoLectura.OK
+            Case ResultadoLectura.Ok
                 _EsFiguraNueva = False
             Case Else
         End Select

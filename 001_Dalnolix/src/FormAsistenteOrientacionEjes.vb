@@ -20,6 +20,17 @@ Public Class FormAsistenteOrientacionEjes
     Private Vista As ConfigVista
     Private EjesPantalla As ClsEjesPantalla
 
+    ''' <summary>
+    ''' The wizard has its own view, so the axis marker turns without touching the figure's view.
+    ''' </summary>
+    Public Sub New()
+        InitializeComponent()
+        Vista = New ConfigVista
+        EjesPantalla = New ClsEjesPantalla(Vista)
+        AnguloTita = Vista.AnguloTita
+        AnguloPhi = Vista.AnguloPhi
+    End Sub
+
     Public Property Imagen() As Image
         Get
             Return _Imagen
@@ -253,6 +264,74 @@ Public Class FormAsistenteOrientacionEjes
         PB.Actualizar()
         PB.Cursor = Cursors.Default
 
+    End Sub
+
+    ''' <summary>
+    ''' Screen directions of world X and Z under AnguloTita and AnguloPhi, as Transforma.r projects
+    ''' one unit along each, made unit length in the Y-up frame of the axis marker.
+    ''' </summary>
+    Private Sub CalcularVectores()
+        CosenoTita = CSng(Math.Cos(Math.PI * AnguloTita / 180))
+        SenoTita = CSng(Math.Sin(Math.PI * AnguloTita / 180))
+        CosenoPhi = CSng(Math.Cos(Math.PI * AnguloPhi / 180))
+        SenoPhi = CSng(Math.Sin(Math.PI * AnguloPhi / 180))
+        Dim Escorzo As Single = SenoTita * (PARAMETROS.PROPORCION - Math.Abs(CosenoTita)) / PARAMETROS.PROPORCION
+        VectorX = Unitario(-SenoPhi, CosenoPhi * Escorzo)
+        VectorZ = Unitario(CosenoPhi, SenoPhi * Escorzo)
+    End Sub
+
+    ''' <summary>
+    ''' An axis seen end-on has no direction on screen and stays (0, 0).
+    ''' </summary>
+    Private Shared Function Unitario(ByVal X As Single, ByVal Y As Single) As PointF
+        Dim Largo As Single = CSng(Math.Sqrt(X ^ 2 + Y ^ 2))
+        If Largo = 0 Then Return New PointF(0, 0)
+        Return New PointF(X / Largo, Y / Largo)
+    End Function
+
+    Private Sub PB_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PB.MouseDown
+        If e.Button <> MouseButtons.Left Then Exit Sub
+        If ModoDibujoX Then
+            DibujandoX = True
+            P0_X = e.Location
+            P1_X = e.Location
+        ElseIf ModoDibujoZ Then
+            DibujandoZ = True
+            P0_Z = e.Location
+            P1_Z = e.Location
+        End If
+    End Sub
+
+    Private Sub PB_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PB.MouseMove
+        If DibujandoX Then
+            P1_X = e.Location
+            PB.Actualizar()
+        ElseIf DibujandoZ Then
+            P1_Z = e.Location
+            PB.Actualizar()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' An arrow with a length becomes valid and ends its mode; with both valid the angles are
+    ''' estimated.
+    ''' </summary>
+    Private Sub PB_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PB.MouseUp
+        If DibujandoX Then
+            DibujandoX = False
+            P1_X = e.Location
+            EjeXValido = P1_X <> P0_X
+            ModoDibujoX = Not EjeXValido
+        ElseIf DibujandoZ Then
+            DibujandoZ = False
+            P1_Z = e.Location
+            EjeZValido = P1_Z <> P0_Z
+            ModoDibujoZ = Not EjeZValido
+        Else
+            Exit Sub
+        End If
+        EstimarAngulos()
+        PB.Actualizar()
     End Sub
 
     Private Sub B_PlanoYX_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles B_PlanoYX.Click

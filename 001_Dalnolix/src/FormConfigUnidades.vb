@@ -8,18 +8,18 @@ Public Class FormConfigUnidades
 
     Public Property Unidad() As EnumUnidadMedicion
         Get
-            ' Reads the radio buttons, so having neither one checked yields Mil.
+            ' Reads the radio buttons, so having neither one checked yields mils.
             If RB_micron.Checked Then
-                Return EnumUnidadMedicion.Micra
+                Return EnumUnidadMedicion.µm
             Else
-                Return EnumUnidadMedicion.Mil
+                Return EnumUnidadMedicion.mils
             End If
         End Get
         Set(ByVal val As EnumUnidadMedicion)
             _unidad = val
 
-            ' Any value other than Micra checks the mils button.
-            If (val = EnumUnidadMedicion.Micra) Then
+            ' Any value other than µm checks the mils button.
+            If (val = EnumUnidadMedicion.µm) Then
                 RB_micron.Checked = True
             Else
                 RB_Mils.Checked = True

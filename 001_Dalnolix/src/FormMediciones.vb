@@ -17,23 +17,23 @@ Public Class FormMediciones
         If OFD.ShowDialog() = Windows.Forms.DialogResult.OK Then
             result = MAINTraqODS.Service.CargarMediciones(OFD.FileName, MedicionesBuff)
             Select Case result
-                Case ResultadoLectura.ErrorVersion
+                Case ResultadoLectura.ArchivoMasNuevo
                     MsgBox("El archivo seleccionado corresponde a una nueva version de MAINTRAQ ODS." + _
                     vbNewLine + vbNewLine + "Instale la útlima versión disponible para abrirlo", MsgBoxStyle.Exclamation, "MAINTraq ODS")
                     Exit Sub
-                Case ResultadoLectura.ErrorFormatoIncorrecto
+                Case ResultadoLectura.ErrorArchivo
                     MsgBox("El archivo seleccionado no corresponde a MAINTraq ODS", MsgBoxStyle.Exclamation, "MAINTraq ODS")
                     Exit Sub
-                Case ResultadoLectura.ErrorAlLeer
+                Case ResultadoLectura.ErrorLectura
                     MsgBox("Se produjo un error al leer el archivo", MsgBoxStyle.Exclamation, "MAINTraq ODS")
                     Exit Sub
-                Case ResultadoLectura.Exito
+                Case ResultadoLectura.Ok
                     ' SIGA
                 Case Else
                     ' Any other result returns silently, without a message.
                     Exit Sub
             End Select
-            ' Items are added only after Exito. Any other result exits first, so nothing from that
+            ' Items are added only after Ok. Any other result exits first, so nothing from that
             ' file reaches the list or the collection.
             For Each med As MedicionODS In MedicionesBuff
                 LV_Mediciones.Items.Add(New LviMed(med))
