@@ -355,15 +355,15 @@ Public Class PanelAnimador
             End If
         End Sub
         ''' <summary>
-        ''' mils are shown with one decimal. Any other unit is the mils value divided by 25.4 with
-        ''' two decimals, so 25.4 becomes "1.00". The trailing spaces pad the text inside the
+        ''' mils are shown with one decimal. Any other unit is the mils value times 25.4 µm with
+        ''' two decimals, so 1 becomes "25.40". The trailing spaces pad the text inside the
         ''' centered column.
         ''' </summary>
         Private Function AmpToString(ByVal Amp As Single) As String
             If _Vista.Unidad = EnumUnidadMedicion.mils Then
                 Return Amp.ToString("N1") & "  "
             Else
-                Return (Amp / 25.4).ToString("N2") & "  "
+                Return (Amp * 25.4).ToString("N2") & "  "
             End If
         End Function
 

@@ -607,7 +607,7 @@ Public Class Entity
         Private _CPM As Integer
         Private _Comentarios As String
 
-        Private _MedicionesDePunto As ColeccionDeMedicionesDePunto
+        Private _MedicionesDePunto As New ColeccionDeMedicionesDePunto
 
         ''' <summary>
         ''' Passes the run itself so ColeccionDeMedicionesODS can forward it unchanged.
