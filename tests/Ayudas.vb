@@ -9,13 +9,14 @@ Imports Dalnolix.MAINTraqODS.Entity
 Friend Module Ayudas
 
     ''' <summary>
-    ''' Answers the next modal form of type T once it shows: Accion sets its fields and closes it.
+    ''' Answers the next modal form of type T (and of the given class name, for Mono's own dialogs)
+    ''' once it shows: Accion sets its fields and closes it.
     ''' </summary>
-    Public Sub AlAbrirse(Of T As Form)(ByVal Accion As Action(Of T))
+    Public Sub AlAbrirse(Of T As Form)(ByVal Accion As Action(Of T), Optional ByVal Clase As String = Nothing)
         Dim Reloj As New Timer With {.Interval = 30}
         AddHandler Reloj.Tick, Sub()
                                    For Each F As Form In Application.OpenForms.Cast(Of Form).ToArray
-                                       If TypeOf F Is T AndAlso F.Visible Then
+                                       If TypeOf F Is T AndAlso F.Visible AndAlso (Clase Is Nothing OrElse F.GetType.Name = Clase) Then
                                            Reloj.Stop()
                                            Accion(CType(F, T))
                                            Return
@@ -26,13 +27,30 @@ Friend Module Ayudas
     End Sub
 
     ''' <summary>
+    ''' The text of the last message box answered by ResponderMensaje.
+    ''' </summary>
+    Public UltimoMensaje As String
+
+    ''' <summary>
     ''' Answers the next message box with the given button.
     ''' </summary>
     Public Sub ResponderMensaje(ByVal Respuesta As DialogResult)
+        UltimoMensaje = Nothing
         AlAbrirse(Of Form)(Sub(F)
-                               If F.GetType.Name <> "MessageBoxForm" Then Return
+                               UltimoMensaje = Campo(Of String)(F, "msgbox_text")
                                F.DialogResult = Respuesta
-                           End Sub)
+                           End Sub, "MessageBoxForm")
+    End Sub
+
+    ''' <summary>
+    ''' Answers the next file dialog with the given file, as if typed and accepted.
+    ''' </summary>
+    Public Sub ResponderArchivo(ByVal Ruta As String)
+        AlAbrirse(Of Form)(Sub(F)
+                               Dim Controles As Control() = F.Controls.Cast(Of Control).ToArray
+                               Controles.OfType(Of ComboBox).First(Function(C) C.DropDownStyle = ComboBoxStyle.DropDown).Text = Ruta
+                               Controles.OfType(Of Button).First(Function(B) B.Text = "Save" OrElse B.Text = "Open").PerformClick()
+                           End Sub, "DialogForm")
     End Sub
 
     Public Function Control(Of T As Control)(ByVal Contenedor As Control, ByVal Nombre As String) As T
@@ -83,9 +101,10 @@ Friend Module Ayudas
         Raton(C, "MouseUp", X1, Y1, Boton)
     End Sub
 
-    Public Sub Tecla(ByVal C As Control, ByVal K As Keys)
-        GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(C, {New KeyEventArgs(K)})
-        GetType(Control).GetMethod("OnKeyUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(C, {New KeyEventArgs(K)})
+    Public Sub Tecla(ByVal C As Control, ByVal K As Keys, Optional ByVal Evento As String = Nothing)
+        For Each E As String In If(Evento Is Nothing, {"OnKeyDown", "OnKeyUp"}, {Evento})
+            GetType(Control).GetMethod(E, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(C, {New KeyEventArgs(K)})
+        Next
     End Sub
 
     ''' <summary>
