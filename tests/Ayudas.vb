@@ -12,7 +12,7 @@ Friend Module Ayudas
     ''' Answers the next modal form of type T (and of the given class name, for Mono's own dialogs)
     ''' once it shows: Accion sets its fields and closes it.
     ''' </summary>
-    Public Sub AlAbrirse(Of T As Form)(ByVal Accion As Action(Of T), Optional ByVal Clase As String = Nothing)
+    Public Function AlAbrirse(Of T As Form)(ByVal Accion As Action(Of T), Optional ByVal Clase As String = Nothing) As Timer
         Dim Reloj As New Timer With {.Interval = 30}
         AddHandler Reloj.Tick, Sub()
                                    For Each F As Form In Application.OpenForms.Cast(Of Form).ToArray
@@ -24,7 +24,8 @@ Friend Module Ayudas
                                    Next
                                End Sub
         Reloj.Start()
-    End Sub
+        Return Reloj
+    End Function
 
     ''' <summary>
     ''' The text of the last message box answered by ResponderMensaje.
