@@ -266,8 +266,10 @@ Public Class FormGenerandoVideo
             Dim bmData As System.Drawing.Imaging.BitmapData
             Dim bmpRect As New Rectangle(0, 0, bmp.Width, bmp.Height)
             Dim lRes As Integer
-            ' Flips the rows in place, so the buffer holds the bottom row first.
-            bmp.RotateFlip(System.Drawing.RotateFlipType.Rotate180FlipX)
+            ' Flips the rows in place, so the buffer holds the bottom row first. The flip is taken as a
+            ' transpose and a quarter turn back, since Mono's libgdiplus leaves Rotate180FlipX undone.
+            bmp.RotateFlip(System.Drawing.RotateFlipType.Rotate90FlipX)
+            bmp.RotateFlip(System.Drawing.RotateFlipType.Rotate270FlipNone)
             ' The write length comes from the stride field and TamañoCuadro.Height rather than
             ' bmData, so the bitmap must keep the size TamañoCuadro.
             bmData = bmp.LockBits(bmpRect, System.Drawing.Imaging.ImageLockMode.ReadOnly, Imaging.PixelFormat.Format24bppRgb)

@@ -1,0 +1,58 @@
+Imports Dalnolix
+
+''' <summary>
+''' Generar video: FormGenerandoVideo asks for the frames and writes them with the AVI library.
+''' </summary>
+Public Class VideoTests
+
+    <Fact>
+    Public Sub ElAviTieneLosCuadrosLaFrecuenciaYElTamañoPedidos()
+        Dim Ruta As String = ArchivoTemporal(".avi")
+        Dim Form As New FormGenerandoVideo With {.FileName = Ruta, .TamañoCuadro = New Size(64, 48), .FrameRate = 25, .CantidadCuadros = 6}
+        ' Each frame is a plain colour with a black square in its top left corner.
+        AddHandler Form.ON_DibujarCuadro, Sub(ByRef Imagen As Bitmap, Indice As Integer)
+                                              Using G As Graphics = Graphics.FromImage(Imagen)
+                                                  G.Clear(Color.FromArgb(40 * Indice, 100, 200))
+                                                  G.FillRectangle(Brushes.Black, 0, 0, 8, 8)
+                                              End Using
+                                          End Sub
+        Form.ShowDialog()
+
+        Dim Avi() As Byte = IO.File.ReadAllBytes(Ruta)
+        Assert.Equal("RIFF", Texto(Avi, 0))
+        Assert.Equal(Avi.Length - 8, BitConverter.ToInt32(Avi, 4))
+        Dim Avih As Integer = Buscar(Avi, "avih") + 8
+        Assert.Equal({40000, 6}, {BitConverter.ToInt32(Avi, Avih), BitConverter.ToInt32(Avi, Avih + 16)})
+        Assert.Equal({64, 48}, {BitConverter.ToInt32(Avi, Avih + 32), BitConverter.ToInt32(Avi, Avih + 36)})
+        Dim Strh As Integer = Buscar(Avi, "strh") + 8
+        Assert.Equal("vids", Texto(Avi, Strh))
+        Assert.Equal({1, 25, 6}, {BitConverter.ToInt32(Avi, Strh + 20), BitConverter.ToInt32(Avi, Strh + 24), BitConverter.ToInt32(Avi, Strh + 32)})
+        Dim Strf As Integer = Buscar(Avi, "strf") + 8
+        Assert.Equal({64, 48}, {BitConverter.ToInt32(Avi, Strf + 4), BitConverter.ToInt32(Avi, Strf + 8)})
+        Assert.Equal(24, BitConverter.ToInt16(Avi, Strf + 14))
+        Assert.Equal(6 * 16, BitConverter.ToInt32(Avi, Buscar(Avi, "idx1") + 4))
+
+        ' Bottom-up rows of blue, green, red: the last row is the top of the picture.
+        Dim Cuadro As Integer = Buscar(Avi, "00db")
+        For i As Integer = 0 To 5
+            Assert.Equal(64 * 3 * 48, BitConverter.ToInt32(Avi, Cuadro + 4))
+            Dim Datos As Integer = Cuadro + 8
+            Assert.Equal({200, 100, 40 * i}, {CInt(Avi(Datos)), CInt(Avi(Datos + 1)), CInt(Avi(Datos + 2))})
+            Assert.Equal({0, 0, 0}, {CInt(Avi(Datos + 47 * 192)), CInt(Avi(Datos + 47 * 192 + 1)), CInt(Avi(Datos + 47 * 192 + 2))})
+            Cuadro = Datos + 64 * 3 * 48
+        Next
+        IO.File.Delete(Ruta)
+    End Sub
+
+    Private Function Texto(ByVal Datos() As Byte, ByVal Inicio As Integer) As String
+        Return Text.Encoding.ASCII.GetString(Datos, Inicio, 4)
+    End Function
+
+    Private Function Buscar(ByVal Datos() As Byte, ByVal Id As String) As Integer
+        For i As Integer = 0 To Datos.Length - 4
+            If Texto(Datos, i) = Id Then Return i
+        Next
+        Return -1
+    End Function
+
+End Class
