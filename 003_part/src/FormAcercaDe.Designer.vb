@@ -1,5 +1,6 @@
 Imports System.Windows.Forms
 
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class FormAcercaDe
     Inherits System.Windows.Forms.Form
 
