@@ -44,6 +44,29 @@ Public Class VideoTests
         IO.File.Delete(Ruta)
     End Sub
 
+    <Fact>
+    Public Sub GenerarVideoDejaLaVistaComoEstaba()
+        Dim Anim As Animador3D = Nothing, Figura As FiguraODSPresentacion = Nothing
+        Using F = AbrirVentana(Anim, Figura)
+            CrearCubo(F)
+            Figura.Vista.SetEjes(100, 30)
+            Dim Antes As ConfigVista = Figura.Vista.Clone
+            Dim Ruta As String = ArchivoTemporal(".avi")
+            AlAbrirse(Of FormConfigVideo)(Sub(D)
+                                              Control(Of CheckBox)(D, "CB_Superior").Checked = True
+                                              Pulsar(D, "B_Aceptar")
+                                          End Sub)
+            ResponderArchivo(Ruta)
+            Campo(Of MenuItem)(F, "MI_GenerarVideo").PerformClick()
+            Dim Avi() As Byte = IO.File.ReadAllBytes(Ruta)
+            IO.File.Delete(Ruta)
+            Dim Avih As Integer = Buscar(Avi, "avih") + 8
+            Assert.Equal({72, 640, 480}, {BitConverter.ToInt32(Avi, Avih + 16), BitConverter.ToInt32(Avi, Avih + 32), BitConverter.ToInt32(Avi, Avih + 36)})
+            Dim V As ConfigVista = Figura.Vista
+            Assert.Equal({Antes.AnguloTita, Antes.AnguloPhi, Antes.ZoomX, Antes.ZoomDinamicoX, Antes.Tamaño.Width}, {V.AnguloTita, V.AnguloPhi, V.ZoomX, V.ZoomDinamicoX, V.Tamaño.Width})
+        End Using
+    End Sub
+
     Private Function Texto(ByVal Datos() As Byte, ByVal Inicio As Integer) As String
         Return Text.Encoding.ASCII.GetString(Datos, Inicio, 4)
     End Function

@@ -718,6 +718,9 @@ Partial Public Class Animador3D : Inherits GraficadorBase
                 Vista.ZoomX = LastVista.ZoomX
                 Vista.ZoomY = LastVista.ZoomY
                 Vista.ZoomZ = LastVista.ZoomZ
+                Vista.ZoomDinamicoX = LastVista.ZoomDinamicoX
+                Vista.ZoomDinamicoY = LastVista.ZoomDinamicoY
+                Vista.ZoomDinamicoZ = LastVista.ZoomDinamicoZ
                 Vista.SetEjes(LastVista.AnguloTita, LastVista.AnguloPhi)
                 ' The field and the Vista flag are written directly, not through
                 ' ImagenFondoVisible. Going through the setter would reset the camera and zoom
