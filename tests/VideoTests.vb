@@ -67,6 +67,27 @@ Public Class VideoTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub CancelarMientrasSeGeneraBorraElArchivo()
+        Dim Ruta As String = ArchivoTemporal(".avi")
+        Dim Form As New FormGenerandoVideo With {.FileName = Ruta, .TamañoCuadro = New Size(64, 48), .CantidadCuadros = 1000}
+        Dim Cuadros As Integer = 0
+        AddHandler Form.ON_DibujarCuadro, Sub(ByRef Imagen As Bitmap, Indice As Integer)
+                                              Cuadros = Indice + 1
+                                              Dim Dibujando As Stopwatch = Stopwatch.StartNew
+                                              While Dibujando.ElapsedMilliseconds < 10
+                                              End While
+                                          End Sub
+        AlAbrirse(Of FormGenerandoVideo)(Sub(D) Pulsar(D, "B_Cancelar"))
+        Form.ShowDialog()
+        Dim Espera As Stopwatch = Stopwatch.StartNew
+        While IO.File.Exists(Ruta) AndAlso Espera.ElapsedMilliseconds < 5000
+            Threading.Thread.Sleep(50)
+        End While
+        Assert.InRange(Cuadros, 1, 999)
+        Assert.False(IO.File.Exists(Ruta))
+    End Sub
+
     Private Function Texto(ByVal Datos() As Byte, ByVal Inicio As Integer) As String
         Return Text.Encoding.ASCII.GetString(Datos, Inicio, 4)
     End Function
