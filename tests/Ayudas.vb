@@ -102,6 +102,24 @@ Friend Module Ayudas
         Raton(C, "MouseUp", X1, Y1, Boton)
     End Sub
 
+    ''' <summary>
+    ''' Clicks a button of the window's toolbar.
+    ''' </summary>
+    Public Sub PulsarBoton(ByVal F As Form, ByVal Nombre As String)
+        Llamar(Campo(Of ToolBar)(F, "TB"), "OnButtonClick", New ToolBarButtonClickEventArgs(Campo(Of ToolBarButton)(F, Nombre)))
+    End Sub
+
+    ''' <summary>
+    ''' The canvas drawn into a bitmap of its size.
+    ''' </summary>
+    Public Function Dibujo(ByVal Anim As Animador3D) As Bitmap
+        Dim B As New Bitmap(Anim.Width, Anim.Height)
+        Using G As Graphics = Graphics.FromImage(B)
+            Anim.ImprimirGrafico(G, New RectangleF(0, 0, Anim.Width, Anim.Height))
+        End Using
+        Return B
+    End Function
+
     Public Sub Tecla(ByVal C As Control, ByVal K As Keys, Optional ByVal Evento As String = Nothing)
         For Each E As String In If(Evento Is Nothing, {"OnKeyDown", "OnKeyUp"}, {Evento})
             GetType(Control).GetMethod(E, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(C, {New KeyEventArgs(K)})

@@ -284,7 +284,7 @@ Public Class EdicionTests
     Public Sub NumerarPorClicsEnOrden()
         Using F = AbrirVentana(Anim, Figura)
             CrearCubo(F)
-            Llamar(Campo(Of ToolBar)(F, "TB"), "OnButtonClick", New ToolBarButtonClickEventArgs(Campo(Of ToolBarButton)(F, "TBB_ModoNumerar")))
+            PulsarBoton(F, "TBB_ModoNumerar")
             Dim Puntos = {8, 7, 6}.Select(Function(N) PuntoPantalla(Figura, N)).ToArray
             For Each P As ClsPuntoPantalla In Puntos
                 Dim S As Point = EnPantalla(Anim, P)

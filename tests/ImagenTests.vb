@@ -100,8 +100,7 @@ Public Class ImagenTests
     End Sub
 
     Private Function CentroDelDibujo() As Color
-        Using B As New Bitmap(Anim.Width, Anim.Height), G As Graphics = Graphics.FromImage(B)
-            Anim.ImprimirGrafico(G, New RectangleF(0, 0, Anim.Width, Anim.Height))
+        Using B As Bitmap = Dibujo(Anim)
             Return B.GetPixel(Anim.Width \ 2, Anim.Height \ 2)
         End Using
     End Function

@@ -167,15 +167,15 @@ Public Class MedicionesTests
             Campo(Of MenuItem)(F, "MI_VelRapida").PerformClick()
             Llamar(Anim, "T_Animacion_Tick", T, EventArgs.Empty)
             Assert.Equal(31, Campo(Of Integer)(Anim, "T00"))
-            Dim En31 As Byte() = Dibujo(Anim)
+            Dim En31 As Byte() = Pixeles(Anim)
 
             Campo(Of MenuItem)(F, "MI_Pausar").PerformClick()
             Assert.True(Anim.Pausado)
             Tecla(Anim, Keys.Right)
-            Llamar(Campo(Of ToolBar)(F, "TB"), "OnButtonClick", New ToolBarButtonClickEventArgs(Campo(Of ToolBarButton)(F, "TBB_AvanzarAnimacion")))
+            PulsarBoton(F, "TBB_AvanzarAnimacion")
             Assert.Equal(33, Campo(Of Integer)(Anim, "T00"))
             ' The moving link of point 7 is drawn elsewhere at another phase.
-            Assert.NotEqual(En31, Dibujo(Anim))
+            Assert.NotEqual(En31, Pixeles(Anim))
 
             Campo(Of MenuItem)(F, "MI_Animar").PerformClick()
             Assert.False(Anim.Animando)
@@ -183,9 +183,8 @@ Public Class MedicionesTests
         End Using
     End Sub
 
-    Private Function Dibujo(ByVal Anim As Animador3D) As Byte()
-        Using B As New Bitmap(Anim.Width, Anim.Height), G As Graphics = Graphics.FromImage(B), MS As New IO.MemoryStream
-            Anim.ImprimirGrafico(G, New RectangleF(0, 0, Anim.Width, Anim.Height))
+    Private Function Pixeles(ByVal Anim As Animador3D) As Byte()
+        Using B As Bitmap = Dibujo(Anim), MS As New IO.MemoryStream
             B.Save(MS, Imaging.ImageFormat.Bmp)
             Return MS.ToArray
         End Using

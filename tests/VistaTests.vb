@@ -38,14 +38,13 @@ Public Class VistaTests
         Dim Anim As Animador3D = Nothing, Figura As FiguraODSPresentacion = Nothing
         Using F = AbrirVentana(Anim, Figura)
             CrearCubo(F, 5000)
-            Dim TB As ToolBar = Campo(Of ToolBar)(F, "TB")
             For Each Vista As String In {"TBB_VistaYX", "TBB_VistaZX", "TBB_VistaZY", "TBB_Vista3D", "TBB_AjustarVistaActual"}
-                Llamar(TB, "OnButtonClick", New ToolBarButtonClickEventArgs(Campo(Of ToolBarButton)(F, Vista)))
+                PulsarBoton(F, Vista)
                 For Each P As ClsPuntoPantalla In Figura.PuntosPantalla
                     Assert.True(Anim.ClientRectangle.Contains(EnPantalla(Anim, P)), Vista)
                 Next
             Next
-            Llamar(TB, "OnButtonClick", New ToolBarButtonClickEventArgs(Campo(Of ToolBarButton)(F, "TBB_VistaZX")))
+            PulsarBoton(F, "TBB_VistaZX")
             Assert.Equal(New PointF(90, 0), New PointF(Figura.Vista.AnguloTita, Figura.Vista.AnguloPhi))
         End Using
     End Sub
@@ -102,8 +101,7 @@ Public Class VistaTests
     ''' Pixels that differ from the background when the canvas is drawn into a bitmap.
     ''' </summary>
     Private Function PixelesDibujados(ByVal Anim As Animador3D) As Integer
-        Using B As New Bitmap(Anim.Width, Anim.Height), G As Graphics = Graphics.FromImage(B)
-            Anim.ImprimirGrafico(G, New RectangleF(0, 0, Anim.Width, Anim.Height))
+        Using B As Bitmap = Dibujo(Anim)
             Dim Fondo As Color = B.GetPixel(1, B.Height - 2)
             Dim N As Integer = 0
             For X As Integer = 0 To B.Width - 1

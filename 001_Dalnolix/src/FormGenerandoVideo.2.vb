@@ -9,9 +9,7 @@ Partial Public Class FormGenerandoVideo
         Private Function CreateStream() As EnumResultado
             Try
                 ' Rows of 24-bit pixels rounded up to 4 bytes, the stride AddFrame writes with.
-                strideInt = (TamañoCuadro.Width * 3 + 3) And Not 3
-                stride = CUInt(strideInt)
-                strideU = stride
+                stride = CUInt((TamañoCuadro.Width * 3 + 3) And Not 3)
                 widthU = CUInt(TamañoCuadro.Width)
                 heightU = CUInt(TamañoCuadro.Height)
 
@@ -20,7 +18,7 @@ Partial Public Class FormGenerandoVideo
                 Info.fccHandler = fccHandler
                 Info.dwScale = 1
                 Info.dwRate = frameRate
-                Info.dwSuggestedBufferSize = strideU * heightU
+                Info.dwSuggestedBufferSize = stride * heightU
                 Info.rcFrame.right = widthU
                 Info.rcFrame.bottom = heightU
                 Info.szName = New UInt16(63) {}
@@ -40,7 +38,7 @@ Partial Public Class FormGenerandoVideo
                 Formato.biHeight = TamañoCuadro.Height
                 Formato.biPlanes = 1
                 Formato.biBitCount = 24
-                Formato.biSizeImage = strideU * heightU
+                Formato.biSizeImage = stride * heightU
                 If Avi.AVIStreamSetFormat(StremCompress, 0, Formato, CInt(Formato.biSize)) <> 0 Then Return EnumResultado.ErrorDesconocido
 
                 Return EnumResultado.Ok
