@@ -218,10 +218,10 @@ Public Class EdicionTests
             Dim P1 As Point = EnPantalla(Anim, PuntoPantalla(Figura, 1))
             Raton(Anim, "MouseDown", P7.X, P7.Y)
             Raton(Anim, "MouseUp", P7.X, P7.Y)
-            Tecla(Anim, Keys.ShiftKey, "OnKeyDown")
+            Tecla(Anim, Keys.ShiftKey Or Keys.Shift, "OnKeyDown")
             Raton(Anim, "MouseDown", P1.X, P1.Y)
             Raton(Anim, "MouseUp", P1.X, P1.Y)
-            Tecla(Anim, Keys.ShiftKey, "OnKeyUp")
+            Tecla(Anim, Keys.ShiftKey Or Keys.Shift, "OnKeyUp")
             Assert.Equal({1, 7}, Seleccionados)
 
             ' The rubber band from the top left corner to the centre takes what lies inside.
@@ -262,14 +262,15 @@ Public Class EdicionTests
             Assert.InRange(Final.X, Destino.X - 2, Destino.X + 2)
             Assert.InRange(Final.Y, Destino.Y - 2, Destino.Y + 2)
 
-            ' A right release, or Esc, puts the point back where the drag began.
+            ' A right release, or Esc, puts the point back where the drag began. The right release
+            ' arrives with the left button still held.
             Dim X As Single = P.Punto.X
             Inicio = Final
             Raton(Anim, "MouseDown", Inicio.X, Inicio.Y)
             Raton(Anim, "MouseMove", Inicio.X, Inicio.Y + 10)
             Raton(Anim, "MouseMove", Inicio.X, Inicio.Y + 40)
             Assert.NotEqual({X, 200.0F, 200}, {P.Punto.X, P.Punto.Y, P.Punto.Z})
-            Raton(Anim, "MouseUp", Inicio.X, Inicio.Y + 40, MouseButtons.Right)
+            Raton(Anim, "MouseUp", Inicio.X, Inicio.Y + 40, MouseButtons.Left Or MouseButtons.Right)
             Assert.Equal({X, 200.0F, 200}, {P.Punto.X, P.Punto.Y, P.Punto.Z})
             Raton(Anim, "MouseDown", Inicio.X, Inicio.Y)
             Raton(Anim, "MouseMove", Inicio.X + 10, Inicio.Y)

@@ -70,13 +70,22 @@ Public Class ImpresionTests
     Public Sub ConfigurarEncabezadoGuardaLoQueSeAcepta()
         Dim Archivo As String = IO.Path.Combine(Application.StartupPath, "PruebaInforme.hdr")
         Try
-            ' An empty Empresa asks to go on editing; No leaves without saving.
-            ResponderMensaje(DialogResult.No)
+            ' An empty Empresa asks to go on editing: Sí keeps the dialog open, No leaves without
+            ' saving.
+            Dim SigueAbierto As Boolean = False, Reloj As Timer = Nothing
             AlAbrirse(Of FormInforme)(Sub(D)
                                           Control(Of TextBox)(D, "TB_Empresa").Text = " "
+                                          ResponderMensaje(DialogResult.Yes)
                                           Pulsar(D, "B_Aceptar")
+                                          Reloj = AlAbrirse(Of FormInforme)(Sub(D2)
+                                                                                SigueAbierto = True
+                                                                                ResponderMensaje(DialogResult.No)
+                                                                                Pulsar(D2, "B_Aceptar")
+                                                                            End Sub)
                                       End Sub)
             EncabezadoService.MostrarFormConfigurar("PruebaInforme")
+            Reloj.Stop()
+            Assert.True(SigueAbierto)
             Assert.Contains("Empresa", UltimoMensaje)
             Assert.False(IO.File.Exists(Archivo))
 

@@ -84,15 +84,22 @@ Public Class MedicionesTests
             Assert.Equal("Después del cambio de rodamiento", Figura.MedicionesODS(0).Comentarios)
             Assert.Equal("Lado acople", Control(Of ComboBox)(F, "CB_Mediciones").Text)
 
+            ' Deleting the run the panel shows leaves the panel on the one that remains.
+            Dim Otra As New MedicionODS With {.Nombre = "Lado libre", .Fecha = New Date(2024, 5, 18), .CPM = 1790}
+            Figura.MedicionesODS.Add(Otra)
             AlAbrirse(Of FormMediciones)(Sub(D)
                                              Dim LV As ListView = Control(Of ListView)(D, "LV_Mediciones")
-                                             Raton(LV, "MouseDown", LV.Items(0).Bounds.X + 5, LV.Items(0).Bounds.Y + 3)
+                                             Dim Fila As Rectangle = LV.Items.Cast(Of ListViewItem).First(Function(I) I.Text = "Lado acople").Bounds
+                                             Raton(LV, "MouseDown", Fila.X + 5, Fila.Y + 3)
                                              ResponderMensaje(DialogResult.Yes)
                                              Pulsar(D, "B_Eliminar")
                                              Pulsar(D, "B_Cerrar")
                                          End Sub)
             Anim.AdministrarMediciones()
-            Assert.Equal(0, Figura.MedicionesODS.Count)
+            Assert.Equal(1, Figura.MedicionesODS.Count)
+            Assert.Same(Otra, Figura.MedicionSeleccionada)
+            Assert.Equal("Lado libre", Control(Of ComboBox)(F, "CB_Mediciones").Text)
+            Assert.Equal("1790 CPM", Control(Of Label)(F, "L_CPM").Text)
         End Using
     End Sub
 

@@ -49,11 +49,18 @@ Public Class VideoTests
         Dim Anim As Animador3D = Nothing, Figura As FiguraODSPresentacion = Nothing
         Using F = AbrirVentana(Anim, Figura)
             CrearCubo(F)
+            ' A red photo, hidden in the window (Ver > Imagen de Fondo), shown only in the upper
+            ' side view.
+            Dim Foto As New Bitmap(64, 48)
+            Graphics.FromImage(Foto).Clear(Color.Red)
+            Figura.Imagen = Foto
+            Campo(Of MenuItem)(F, "MI_VerImagen").PerformClick()
             Figura.Vista.SetEjes(100, 30)
             Dim Antes As ConfigVista = Figura.Vista.Clone
             Dim Ruta As String = ArchivoTemporal(".avi")
             AlAbrirse(Of FormConfigVideo)(Sub(D)
                                               Control(Of CheckBox)(D, "CB_Superior").Checked = True
+                                              Control(Of RadioButton)(D, "RB_Sup_Img").Checked = True
                                               Pulsar(D, "B_Aceptar")
                                           End Sub)
             ResponderArchivo(Ruta)
@@ -62,6 +69,9 @@ Public Class VideoTests
             IO.File.Delete(Ruta)
             Dim Avih As Integer = Buscar(Avi, "avih") + 8
             Assert.Equal({72, 640, 480}, {BitConverter.ToInt32(Avi, Avih + 16), BitConverter.ToInt32(Avi, Avih + 32), BitConverter.ToInt32(Avi, Avih + 36)})
+            ' The second frame's central view, 395 pixels wide, keeps the photo hidden.
+            Dim Cuadro As Integer = Buscar(Avi, "00db") + 16 + 640 * 480 * 3
+            Assert.DoesNotContain(Enumerable.Range(0, 640 * 480).Where(Function(i) i Mod 640 < 395), Function(i) Avi(Cuadro + 3 * i + 2) > Avi(Cuadro + 3 * i + 1) + 60)
             Dim V As ConfigVista = Figura.Vista
             Assert.Equal({Antes.AnguloTita, Antes.AnguloPhi, Antes.ZoomX, Antes.ZoomDinamicoX, Antes.Tamaño.Width}, {V.AnguloTita, V.AnguloPhi, V.ZoomX, V.ZoomDinamicoX, V.Tamaño.Width})
         End Using

@@ -41,7 +41,7 @@ Inherits GraficadorBase
                 ' A right-button release cancels the move by restoring each moved point from the
                 ' backup at the same index, so both lists must hold the same points in the same
                 ' order.
-                If e.Button = Windows.Forms.MouseButtons.Right Then
+                If (e.Button And Windows.Forms.MouseButtons.Right) = Windows.Forms.MouseButtons.Right Then
 
                     BeginUpdate()
 

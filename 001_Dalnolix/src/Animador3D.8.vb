@@ -101,9 +101,7 @@ Partial Public Class Animador3D
         Vista.ZoomDinamicoY = Din_Central
         Vista.ZoomDinamicoZ = Din_Central
 
-        If Img_Central Then
-            _ImagenFondoVisible = True
-        End If
+        _ImagenFondoVisible = Img_Central
 
         Vista.EndUpdate()
         DibujarEjesImg(G, R_Central, False, False)

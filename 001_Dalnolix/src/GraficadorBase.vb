@@ -174,11 +174,11 @@ Public Class GraficadorBase
     End Function
 
     Private Sub GraficadorBase_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
-        ' KeyValue drops modifier bits, so Shift+A arrives as A.
-        RaiseEvent On_KeyDown(CType(e.KeyValue, Keys))
+        ' KeyCode drops modifier bits, so Shift+A arrives as A.
+        RaiseEvent On_KeyDown(e.KeyCode)
     End Sub
 
     Private Sub GraficadorBase_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
-        RaiseEvent On_KeyUp(CType(e.KeyValue, Keys))
+        RaiseEvent On_KeyUp(e.KeyCode)
     End Sub
 End Class

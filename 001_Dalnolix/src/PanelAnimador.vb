@@ -967,8 +967,9 @@ Public Class PanelAnimador
     ''' </summary>
     Private Sub _Figura_OnMedicionEliminada(ByVal Medicion As MedicionODS) Handles _Figura.OnMedicionEliminada
         If CB_Mediciones.Items.Contains(Medicion) Then
+            Dim EraSeleccionada As Boolean = Figura.MedicionSeleccionada Is Medicion
             CB_Mediciones.Items.Remove(Medicion)
-            If Figura.MedicionSeleccionada Is Medicion Then
+            If EraSeleccionada Then
                 If CB_Mediciones.Items.Count > 0 Then
                     CB_Mediciones.SelectedItem = CB_Mediciones.Items(0)
                 Else

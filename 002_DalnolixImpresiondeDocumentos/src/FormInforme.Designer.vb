@@ -190,7 +190,6 @@ Partial Friend Class FormInforme
         'B_Aceptar
         '
         Me.B_Aceptar.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.B_Aceptar.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.B_Aceptar.FlatStyle = System.Windows.Forms.FlatStyle.System
         Me.B_Aceptar.Location = New System.Drawing.Point(176, 16)
         Me.B_Aceptar.Name = "B_Aceptar"

@@ -90,8 +90,8 @@ Partial Friend Class FormInforme
         Catch EX
             If MsgBox("Debe completar los siguientes datos:" & vbCrLf & EX.Message & vbCrLf & vbCrLf & "¿Desea continuar editandolos?" _
                     , MsgBoxStyle.Critical Or MsgBoxStyle.YesNo, Me._NombrePrograma) = MsgBoxResult.Yes Then
-                ' B_Aceptar closes the dialog with OK, so the result is set to None to keep it
-                ' open. Cancel closes it without saving.
+                ' B_Aceptar closes the dialog with OK only once the header is saved, so the
+                ' result stays None to keep it open. Cancel closes it without saving.
                 Me.DialogResult = Windows.Forms.DialogResult.None
             Else
                 Me.DialogResult = Windows.Forms.DialogResult.Cancel
@@ -117,6 +117,8 @@ Partial Friend Class FormInforme
             MsgBox("No se pudo configurar el encabezado del informe.", MsgBoxStyle.Critical, Me._NombrePrograma)
             ' If saving fails, the dialog stays open and the entered data is kept.
             Me.DialogResult = Windows.Forms.DialogResult.None
+        Else
+            Me.DialogResult = Windows.Forms.DialogResult.OK
         End If
     End Sub
 
