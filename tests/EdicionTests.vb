@@ -102,7 +102,12 @@ Public Class EdicionTests
         IO.File.WriteAllText(Ruta, "no es una figura")
         Assert.Equal(ResultadoLectura.ErrorArchivo, Service.GetFigure(Ruta, New FiguraODS))
 
-        ' A link whose point is missing.
+        ' A link whose point is missing, after one whose points are there.
+        Dim C As New Punto With {.Id = 3}
+        Figura.Puntos.Add(C)
+        Figura.Vinculos.Clear()
+        Figura.Vinculos.Add(New Vinculo(A, C))
+        Figura.Vinculos.Add(New Vinculo(A, B))
         Figura.Puntos.Remove(B)
         Service.GuardarFigura(Figura, Ruta)
         Assert.Equal(ResultadoLectura.ErrorDatos, Service.GetFigure(Ruta, New FiguraODS))
@@ -285,6 +290,9 @@ Public Class EdicionTests
     Public Sub NumerarPorClicsEnOrden()
         Using F = AbrirVentana(Anim, Figura)
             CrearCubo(F)
+            ' The clicks land where the points show after a pan.
+            Tecla(Anim, Keys.T)
+            Arrastrar(Anim, 100, 100, 140, 75)
             PulsarBoton(F, "TBB_ModoNumerar")
             Dim Puntos = {8, 7, 6}.Select(Function(N) PuntoPantalla(Figura, N)).ToArray
             For Each P As ClsPuntoPantalla In Puntos
@@ -295,7 +303,17 @@ Public Class EdicionTests
             Tecla(Anim, Keys.R)
             Assert.Equal({1, 2, 3}, Puntos.Select(Function(P) P.Punto.Numero).ToArray)
             Assert.Equal({4, 5, 6, 7, 8}, Figura.Puntos.Cast(Of Punto).Take(5).Select(Function(P) P.Numero).ToArray)
-            Assert.Same(Puntos(0), Figura.PuntosPantalla(0))
+            Assert.Equal(Enumerable.Range(1, 8), Figura.PuntosPantalla.Cast(Of ClsPuntoPantalla).Select(Function(P) P.Punto.Numero))
+
+            ' Points read from a file in any order are kept by number.
+            Dim Desordenada As New FiguraODS
+            For N As Integer = 40 To 1 Step -1
+                Desordenada.Puntos.Add(New Punto With {.Id = N, .Numero = N})
+            Next
+            Dim Ruta As String = ArchivoTemporal(".ods")
+            Service.GuardarFigura(Desordenada, Ruta)
+            Anim.AbrirFigura(Ruta)
+            Assert.Equal(Enumerable.Range(1, 40), Figura.PuntosPantalla.Cast(Of ClsPuntoPantalla).Select(Function(P) P.Punto.Numero))
         End Using
     End Sub
 
@@ -372,6 +390,13 @@ Public Class EdicionTests
             Pulsar(F, "B_CambiarPunto")
             Assert.Equal(20, P.Numero)
             Assert.Equal("20", Control(Of Label)(F, "L_Punto_Num").Text)
+            ' Ten digits fit in the box; past the largest number it takes the largest.
+            AlAbrirse(Of FormCambiarNumeroDePunto)(Sub(D)
+                                                       Control(Of TextBox)(D, "TB_Numero").Text = "9999999999"
+                                                       Pulsar(D, "B_Aceptar")
+                                                   End Sub)
+            Pulsar(F, "B_CambiarPunto")
+            Assert.Equal(Integer.MaxValue, P.Numero)
         End Using
     End Sub
 

@@ -40,6 +40,11 @@ Public Class ImpresionTests
             Assert.Equal(Doc.Encabezado.RegionDeImpresion.Bottom + 10, Titulo.RegionDeImpresion.Y)
             Assert.Equal({"Página 1 de 3", "Página 2 de 3", "Página 3 de 3"}, Pies)
             Assert.Equal(New RectangleF(100, 930, 600, 30), Doc.Pie.RegionDeImpresion)
+
+            ' Without a header of its own a document prints its plain one.
+            Dim Simple As New Documento
+            Simple.Regiones.Add(Texto(1))
+            Assert.False(Simple.ImprimirProximaPagina(G, Margenes))
         End Using
     End Sub
 
@@ -142,6 +147,21 @@ Public Class ImpresionTests
                 Assert.True(Azules > 100)
                 Assert.Equal("Página 1 de 1", Doc.Pie.TextoDerecho)
             End Using
+
+            ' The photo prints from its blended copy, the second time as the first.
+            Dim Foto As New Bitmap(64, 48, Imaging.PixelFormat.Format24bppRgb)
+            Graphics.FromImage(Foto).Clear(Color.Red)
+            Figura.Imagen = Foto
+            Campo(Of MenuItem)(F, "MI_Trans_Normal").PerformClick()
+            Dim Copias As New List(Of Color)
+            For i As Integer = 1 To 2
+                Using B As New Bitmap(300, 300), G As Graphics = Graphics.FromImage(B)
+                    Anim.ImprimirGrafico(G, New RectangleF(0, 0, 300, 300))
+                    Copias.Add(B.GetPixel(100, 100))
+                End Using
+            Next
+            Assert.Equal({255, 128, 128}, {Copias(1).R, Copias(1).G, Copias(1).B})
+            Assert.Equal(Copias(0), Copias(1))
         End Using
     End Sub
 

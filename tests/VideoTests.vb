@@ -74,6 +74,18 @@ Public Class VideoTests
             Assert.DoesNotContain(Enumerable.Range(0, 640 * 480).Where(Function(i) i Mod 640 < 395), Function(i) Avi(Cuadro + 3 * i + 2) > Avi(Cuadro + 3 * i + 1) + 60)
             Dim V As ConfigVista = Figura.Vista
             Assert.Equal({Antes.AnguloTita, Antes.AnguloPhi, Antes.ZoomX, Antes.ZoomDinamicoX, Antes.Tamaño.Width}, {V.AnguloTita, V.AnguloPhi, V.ZoomX, V.ZoomDinamicoX, V.Tamaño.Width})
+
+            ' The next video, with only the lower side view, scales it by its own fit.
+            AlAbrirse(Of FormConfigVideo)(Sub(D)
+                                              Control(Of CheckBox)(D, "CB_Superior").Checked = False
+                                              Control(Of CheckBox)(D, "CB_Inferior").Checked = True
+                                              Control(Of RadioButton)(D, "RB_Inf_YX").Checked = True
+                                              Pulsar(D, "B_Aceptar")
+                                          End Sub)
+            ResponderArchivo(Ruta)
+            Campo(Of MenuItem)(F, "MI_GenerarVideo").PerformClick()
+            IO.File.Delete(Ruta)
+            Assert.Equal(Campo(Of Single)(Anim, "Esc_Inf") * 0.8F, Campo(Of Single)(Anim, "Esc_Lateral"))
         End Using
     End Sub
 

@@ -133,6 +133,29 @@ Public Class VistaTests
             Control(Of NumericUpDown)(F, "NUD_Centro_X").Value = 50
             Assert.Equal(50.0F, Figura.Vista.CamaraX)
             Assert.NotEqual(Antes.X * 10, P.PuntoEstatico.X)
+
+            ' Away from the origin a zoom change moves the screen centre with it.
+            Figura.Vista.ZoomX = 300
+            Dim Centro As PointF = Figura.Vista.CentroPantalla
+            Figura.Vista.BeginUpdate()
+            Figura.Vista.EndUpdate()
+            Assert.Equal(Figura.Vista.CentroPantalla, Centro)
+
+            ' A box that is not a number yet, in the camera dialog or the panel, leaves the view
+            ' and the panel following later changes.
+            Dim Siguio As Boolean
+            AlAbrirse(Of FormPropCamara)(Sub(D)
+                                             Control(Of NumericUpDown)(D, "NUD_X").Controls.OfType(Of TextBox).First.Text = "-"
+                                             Antes = P.PuntoEstatico
+                                             Figura.Vista.CamaraX = 0
+                                             Siguio = P.PuntoEstatico <> Antes
+                                             D.Close()
+                                         End Sub)
+            Anim.ConfigurarCamara()
+            Assert.True(Siguio)
+            Control(Of NumericUpDown)(F, "NUD_Centro_Y").Controls.OfType(Of TextBox).First.Text = ""
+            Figura.Vista.SetEjes(100, 30)
+            Assert.Equal(100D, Control(Of NumericUpDown)(F, "NUD_RotXY").Value)
         End Using
     End Sub
 

@@ -296,6 +296,8 @@ Partial Public Class Animador3D
 
                 G.DrawImage(V2_ImagenSinAlfa, DestRect)
                 Me.Cursor = Cur
+            ElseIf Imprimiendo Then
+                G.DrawImage(V2_ImagenSinAlfa, DestRect)
             Else
                 Dim ia As New Drawing.Imaging.ImageAttributes
                 ' Only the alpha channel is scaled by TransImg. Color channels pass through

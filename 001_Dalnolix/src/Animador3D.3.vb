@@ -447,7 +447,7 @@ Partial Public Class Animador3D
             Case EnuModoOperacion.Transladar : MouseUpTransladando(e)
             Case EnuModoOperacion.Seleccionar : MouseUpSeleccionando(E2)
             ' Renumbering reacts only on mouse-up; MouseDown has no case for it.
-            Case EnuModoOperacion.Numerar : MouseUpNumerando(e)
+            Case EnuModoOperacion.Numerar : MouseUpNumerando(E2)
             Case EnuModoOperacion.Mover : MouseUpSeleccionando(E2)
             Case EnuModoOperacion.Dibujar : MouseUpDibujando(E2)
         End Select

@@ -283,7 +283,7 @@ Inherits GraficadorBase
             Case EnuModoOperacion.Mover : MouseMoveSeleccionando(NewMGArgs)
             Case EnuModoOperacion.Dibujar : MouseMoveDibujando(NewMGArgs)
             Case EnuModoOperacion.Transladar : MouseMoveTransladando(e)
-            Case EnuModoOperacion.Numerar : MouseMoveNumerando(e)
+            Case EnuModoOperacion.Numerar : MouseMoveNumerando(NewMGArgs)
         End Select
 
     End Sub

@@ -776,6 +776,8 @@ Partial Public Class Animador3D : Inherits GraficadorBase
         Figura.Autoescalar(ImagenFondoVisible)
         Esc_Central = Vista.ZoomX
         Din_Central = Vista.ZoomDinamicoX * 1.5
+        ' A panel left out keeps the start value, so only the enabled panels decide Esc_Lateral.
+        Esc_Sup = 100000.0F : Esc_Med = 100000.0F : Esc_Inf = 100000.0F
         ' The side panels reuse the same Vista one after another and it is not reset between them,
         ' so each panel starts from the state the previous one left, including a background image
         ' turned on by an Imagen panel.

@@ -67,7 +67,7 @@ Friend Class ColeccionDePuntosPantalla
         Implements System.Collections.IComparer
 
         Public Function Compare(ByVal x As Object, ByVal y As Object) As Integer Implements System.Collections.IComparer.Compare
-            Return CInt(CType(x, ClsPuntoPantalla).Punto.Numero < CType(y, ClsPuntoPantalla).Punto.Numero)
+            Return CType(x, ClsPuntoPantalla).Punto.Numero.CompareTo(CType(y, ClsPuntoPantalla).Punto.Numero)
         End Function
 
     End Class

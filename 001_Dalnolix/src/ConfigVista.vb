@@ -205,6 +205,7 @@ Partial Friend Class ConfigVista
         Set(ByVal Value As Single)
             _ZoomX = Value
             If Not OnUpdate Then
+                CalcularCentroPantalla()
                 RaiseEvent OnVariablesDibujoChangesPri()
                 RaiseEvent OnVariablesDibujoChanges()
             End If
@@ -218,6 +219,7 @@ Partial Friend Class ConfigVista
         Set(ByVal Value As Single)
             _ZoomY = Value
             If Not OnUpdate Then
+                CalcularCentroPantalla()
                 RaiseEvent OnVariablesDibujoChangesPri()
                 RaiseEvent OnVariablesDibujoChanges()
             End If
@@ -231,6 +233,7 @@ Partial Friend Class ConfigVista
         Set(ByVal Value As Single)
             _ZoomZ = Value
             If Not OnUpdate Then
+                CalcularCentroPantalla()
                 RaiseEvent OnVariablesDibujoChangesPri()
                 RaiseEvent OnVariablesDibujoChanges()
             End If

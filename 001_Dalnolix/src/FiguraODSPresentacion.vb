@@ -860,7 +860,9 @@ Friend Class FiguraODSPresentacion
             Try
                 'cargar imagen
 
-                Imagen = ComprimirImagen(Image.FromFile(FDialog.FileName))
+                Dim Fuente As Image = Image.FromFile(FDialog.FileName)
+                Imagen = ComprimirImagen(Fuente)
+                Fuente.Dispose()
                 ' Imagen is assigned before scaling, so the orientation wizard below receives the
                 ' compressed image.
                 Vista.BeginUpdate()
@@ -922,6 +924,7 @@ Friend Class FiguraODSPresentacion
         ' Every image is re-encoded as JPEG, whether or not it was shrunk.
         ImgR.Save(s, System.Drawing.Imaging.ImageFormat.Jpeg)
         s.Flush()
+        s.Position = 0
 
         ' Image.FromStream needs its stream to stay open for the life of the image, so s is not
         ' disposed here.

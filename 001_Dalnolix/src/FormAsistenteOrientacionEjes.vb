@@ -247,6 +247,8 @@ Public Class FormAsistenteOrientacionEjes
             Next
         Next
 
+        AnguloTita = mejorTitaFino
+        AnguloPhi = mejorFiFino
         CalcularVectores()
         ' The score ignores sign, so this check decides whether phi must be turned by 180 degrees.
         ' The X direction was built as P0 minus P1, so a dot product <= 0 means the projected X
@@ -258,7 +260,7 @@ Public Class FormAsistenteOrientacionEjes
 
         CalcularVectores()
         AnguloTita = Math.Min(360, mejorTitaFino)
-        AnguloPhi = Math.Min(360, mejorFiFino)
+        AnguloPhi = mejorFiFino Mod 360
         CalcularVectores()
         Vista.SetEjes(AnguloTita, AnguloPhi)
         PB.Actualizar()

@@ -29,13 +29,13 @@ Public Class FormCambiarNumeroDePunto
     Private Sub TB_Numero_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles TB_Numero.LostFocus
         ' Val reads the leading number and ignores the rest; "-7" becomes 7, while "abc" or "0"
         ' becomes 1.
-        NumeroNuevo = Math.Max(Math.Abs(Val(TB_Numero.Text)), 1)
+        NumeroNuevo = Math.Min(Math.Max(Math.Abs(Val(TB_Numero.Text)), 1), Integer.MaxValue)
         TB_Numero.Text = NumeroNuevo.ToString
     End Sub
 
     Private Sub B_Aceptar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles B_Aceptar.Click
         ' Enter triggers the accept button without leaving the box, so LostFocus may not have run.
-        NumeroNuevo = Math.Max(Math.Abs(Val(TB_Numero.Text)), 1)
+        NumeroNuevo = Math.Min(Math.Max(Math.Abs(Val(TB_Numero.Text)), 1), Integer.MaxValue)
         TB_Numero.Text = NumeroNuevo.ToString
 
         ' An unchanged number closes as Cancel, so the caller sees no change.
@@ -66,7 +66,7 @@ Public Class FormCambiarNumeroDePunto
     End Sub
 
     Private Sub TB_Numero_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TB_Numero.MouseLeave
-        NumeroNuevo = Math.Max(Math.Abs(Val(TB_Numero.Text)), 1)
+        NumeroNuevo = Math.Min(Math.Max(Math.Abs(Val(TB_Numero.Text)), 1), Integer.MaxValue)
         TB_Numero.Text = NumeroNuevo.ToString
     End Sub
 

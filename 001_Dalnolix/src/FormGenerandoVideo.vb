@@ -88,7 +88,7 @@ Public Class FormGenerandoVideo
 
 
     Partial Private Class ClsCreator
-        Private aviFile As Integer = Nothing
+        Private aviFile As IntPtr = Nothing
         Private aviStream As IntPtr = Nothing
         Private StremCompress As IntPtr = Nothing
         Private frameRate As UInteger = Nothing
@@ -234,9 +234,9 @@ Public Class FormGenerandoVideo
                     Avi.AVIStreamRelease(Me.aviStream)
                     Me.aviStream = IntPtr.Zero
                 End If
-                If Me.aviFile <> 0 Then
+                If Me.aviFile <> IntPtr.Zero Then
                     Avi.AVIFileRelease(Me.aviFile)
-                    Me.aviFile = 0
+                    Me.aviFile = IntPtr.Zero
                 End If
 
             Catch ex As Exception

@@ -46,6 +46,8 @@ Partial Friend Class FormPropCamara
         Dim Phi As Single, Tita As Single
         Try
             Vista.BeginUpdate()
+            Phi = Vista.AnguloPhi
+            Tita = Vista.AnguloTita
             If CSng(NUD_X.Text) > CSng(NUD_X.Minimum) And CSng(NUD_X.Text) < CSng(NUD_X.Maximum) Then
                 Vista.CamaraX = CSng(NUD_X.Text)
             End If
@@ -65,6 +67,7 @@ Partial Friend Class FormPropCamara
             Vista.SetEjes(Tita, Phi)
             Vista.EndUpdate()
         Catch ex As Exception
+            If Vista IsNot Nothing Then Vista.EndUpdate()
         End Try
     End Sub
 End Class

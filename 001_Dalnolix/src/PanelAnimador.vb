@@ -514,7 +514,8 @@ Public Class PanelAnimador
 
     ''' <summary>
     ''' Runs on every keystroke and reads the typed text, not Value. Text that is not a number
-    ''' throws and is swallowed, so nothing is applied. A rotation outside 0..360 is passed as 0.
+    ''' throws and is swallowed; the boxes read before it still apply. A rotation outside 0..360
+    ''' keeps the view's angle.
     ''' </summary>
     Private Sub ValidatingCamara(ByVal sender As Object, ByVal e As System.EventArgs) Handles NUD_RotZ.TextChanged, NUD_RotXY.TextChanged, NUD_Centro_Z.TextChanged, NUD_Centro_Y.TextChanged, NUD_Centro_X.TextChanged
         If CargandoValores Then Exit Sub
@@ -523,6 +524,8 @@ Public Class PanelAnimador
             ModificandoValores = True
             ' BeginUpdate/EndUpdate groups the camera and angle changes into one view update.
             Figura.Vista.BeginUpdate()
+            Phi = Figura.Vista.AnguloPhi
+            Tita = Figura.Vista.AnguloTita
             If (CType(NUD_Centro_X.Text, Single) >= NUD_Centro_X.Minimum) And (CType(NUD_Centro_X.Text, Single) <= NUD_Centro_X.Maximum) Then
                 Figura.Vista.CamaraX = CType(NUD_Centro_X.Text, Single)
             End If
@@ -538,6 +541,8 @@ Public Class PanelAnimador
             Figura.Vista.EndUpdate()
             ModificandoValores = False
         Catch ex As Exception
+            If Figura IsNot Nothing Then Figura.Vista.EndUpdate()
+            ModificandoValores = False
         End Try
     End Sub
 

@@ -97,7 +97,7 @@ Public Class Documento
 
     Private _Regiones As New ColeccionDeRegiones
     Private _Encabezado As New RegionEncabezado
-    Private _Encabezado1 As I_Region
+    Private _Encabezado1 As I_Region = _Encabezado
     Private _Pie As New RegionPie
     ''' <summary>
     ''' Used as the gap between the header and the first region, and around regions with

@@ -592,7 +592,7 @@ Public Class MAINTraqODS
         Try
             Pd.Print()
         Catch ex As Exception
-            'Do nothing
+            MsgBox("Se produjo un error al imprimir el documento.", MsgBoxStyle.Exclamation, "MAINTraq ODS")
         End Try
 
         Me.Cursor = Cursors.Default

@@ -161,7 +161,7 @@ Public Class Service
             ' follow.
             Dim Id1 As Int32 = BR.ReadInt32
             Dim Id2 As Int32 = BR.ReadInt32
-            Dim PA As Punto, PB As Punto
+            Dim PA As Punto = Nothing, PB As Punto = Nothing
             'me clavo en tres por que no tenemos los punteros
             For Each P As Punto In Puntos
                 If P.Id = Id1 Then PA = P
@@ -233,6 +233,7 @@ Public Class Service
         BR.BaseStream.CopyTo(MS)
         MS.SetLength(Longitud)
         FS.Seek(Longitud + Inicio, SeekOrigin.Begin)
+        MS.Position = 0
 
         Dim Img As Image
         Try

@@ -4,7 +4,7 @@
  * It holds exactly the functions that class declares and writes a real AVI file: the RIFF
  * AVI header, one video stream with the rate and size it was given, the frames as
  * AVIStreamWrite hands them (uncompressed DIB, whatever codec was asked for) and the index.
- * Handles are small numbers, since the caller copies the file handle back into an Integer.
+ * Handles are small numbers.
  */
 #include <stdint.h>
 #include <stdio.h>
