@@ -44,8 +44,7 @@ Public Class Entity
             ' MemberwiseClone is shallow and also copies the hidden event delegate fields.
             ' Handlers attached to the original will therefore fire when the copy changes. Shadows
             ' means a call through an Object reference gets the base clone instead.
-            Dim nuevoPunto As Punto = MyBase.MemberwiseClone()
-            Return nuevoPunto
+            Return MyBase.MemberwiseClone()
         End Function
 
 
@@ -739,7 +738,7 @@ Public Class Entity
             MyBase.Clear()
         End Sub
 
-        Public Sub Sort1()
+        Public Sub Sort()
             ' Sorting InnerList goes around List, so OnSet and the collection events do not fire
             ' and handlers learn nothing of the new order. A null item or one that is not a
             ' MedicionODS makes Compare throw.

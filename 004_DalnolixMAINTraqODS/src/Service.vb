@@ -95,8 +95,7 @@ Public Class Service
     Private Shared Function LeerString(ByVal BR As BinaryReader) As String
         Dim Length As Int32 = BR.ReadInt32
         ' The prefix is a char count, not a byte count, matching GuardarString.
-        Dim S As String = New String(BR.ReadChars(Length))
-        Return S
+        Return New String(BR.ReadChars(Length))
     End Function
 
     Private Shared Function LeerFecha(ByVal BR As BinaryReader) As Date
@@ -121,13 +120,12 @@ Public Class Service
             P.X = BR.ReadSingle
             P.Y = BR.ReadSingle
             P.Z = BR.ReadSingle
-            Dim mX, mY, mZ As Byte
             Dim HayMedX, HayMedY, HayMedZ As Boolean
             Dim SentidoMedicionX As Single, SentidoMedicionY As Single, SentidoMedicionZ As Single
 
-            mX = BR.ReadByte : GetSentidoMedicion(mX, HayMedX, SentidoMedicionX)
-            mY = BR.ReadByte : GetSentidoMedicion(mY, HayMedY, SentidoMedicionY)
-            mZ = BR.ReadByte : GetSentidoMedicion(mZ, HayMedZ, SentidoMedicionZ)
+            GetSentidoMedicion(BR.ReadByte, HayMedX, SentidoMedicionX)
+            GetSentidoMedicion(BR.ReadByte, HayMedY, SentidoMedicionY)
+            GetSentidoMedicion(BR.ReadByte, HayMedZ, SentidoMedicionZ)
 
             P.SetSentidoX(HayMedX, SentidoMedicionX)
             P.SetSentidoY(HayMedY, SentidoMedicionY)
@@ -196,12 +194,12 @@ Public Class Service
         'la cantidad de datos medicion punto que a su vez son un int32, 6 singles y 3 indicadores de ausencia que son bytes
         Dim CantEnsayos As Int32 = BR.ReadInt32
         For n As Int32 = 1 To CantEnsayos
-            Dim [ME] As New MedicionODS
-            [ME].Nombre = LeerString(BR)
-            [ME].Fecha = LeerFecha(BR)
-            [ME].CPM = BR.ReadInt32
-            [ME].Comentarios = LeerString(BR)
-            [ME].MedicionesDePunto.Clear()
+            Dim Ensayo As New MedicionODS
+            Ensayo.Nombre = LeerString(BR)
+            Ensayo.Fecha = LeerFecha(BR)
+            Ensayo.CPM = BR.ReadInt32
+            Ensayo.Comentarios = LeerString(BR)
+            Ensayo.MedicionesDePunto.Clear()
             Dim CantMedsDePunto As Int32 = BR.ReadInt32
             ' Each point record is an Int32 point number and six Singles: three amplitudes,
             ' then three phases.
@@ -214,9 +212,9 @@ Public Class Service
                 MDP.Fase_X = BR.ReadSingle
                 MDP.Fase_Y = BR.ReadSingle
                 MDP.Fase_Z = BR.ReadSingle
-                [ME].MedicionesDePunto.Add(MDP)
+                Ensayo.MedicionesDePunto.Add(MDP)
             Next
-            MedicionesODS.Add([ME])
+            MedicionesODS.Add(Ensayo)
         Next
     End Sub
     Private Shared Function LeerImagen(ByVal BR As BinaryReader, ByVal FS As FileStream) As Image
@@ -351,13 +349,13 @@ Public Class Service
         BW.Write(MedicionesODS.Count)
         ' The field order here must match LeerMedicionesODS exactly, or every later section
         ' misreads.
-        For Each [ME] As MedicionODS In MedicionesODS
-            GuardarString([ME].Nombre, BW)
-            GuardarFecha([ME].Fecha, BW)
-            BW.Write([ME].CPM)
-            GuardarString([ME].Comentarios, BW)
-            BW.Write([ME].MedicionesDePunto.Count)
-            For Each MDP As MedicionDePunto In [ME].MedicionesDePunto
+        For Each Ensayo As MedicionODS In MedicionesODS
+            GuardarString(Ensayo.Nombre, BW)
+            GuardarFecha(Ensayo.Fecha, BW)
+            BW.Write(Ensayo.CPM)
+            GuardarString(Ensayo.Comentarios, BW)
+            BW.Write(Ensayo.MedicionesDePunto.Count)
+            For Each MDP As MedicionDePunto In Ensayo.MedicionesDePunto
                 BW.Write(MDP.Punto)
                 BW.Write(MDP.Amp_X)
                 BW.Write(MDP.Amp_Y)
@@ -371,8 +369,7 @@ Public Class Service
     Private Shared Sub GuardarImagen(ByVal F As FiguraODS, ByVal BW As BinaryWriter)
 
         If F.Imagen Is Nothing Then
-            Dim Longitud As Int64 = 0
-            BW.Write(Longitud)
+            BW.Write(0L)
         Else
             Dim MS As New MemoryStream
             ' The picture is always re-encoded as JPEG, whatever its source format.
@@ -396,7 +393,6 @@ Public Class Service
     Public Shared Function CargarMediciones(ByVal File As String, ByRef MedicionesODS As ColeccionDeMedicionesODS) As Entity.ResultadoLectura
         Dim BR As BinaryReader
         Dim FS As FileStream
-        Const IdArchivoODM As UInt32 = 5063759UI
         Dim Retorno As Entity.ResultadoLectura = Entity.ResultadoLectura.Ok
         ' The collection is cleared before opening, so it must not be Nothing, and it ends
         ' empty on any failure.
@@ -406,7 +402,7 @@ Public Class Service
             BR = New BinaryReader(FS)
             'Leo los primeros cuatro y los comparo con la identificación de archivo Odm, si OK PROSIGO
             Dim IdArchivo As UInt32 = BR.ReadUInt32, VersionLeida As Int32
-            If IdArchivo = IdArchivoODM Then
+            If IdArchivo = STRINGID_ODM Then
                 'Leer Versión
                 VersionLeida = BR.ReadInt32
                 If VersionLeida > VERSION Then
@@ -439,13 +435,13 @@ Public Class Service
         'En esencia, tengo que leer los datos de las mediciones por punto de los ODM
         Dim CantEnsayos As Int32 = BR.ReadInt32
         For i As Int32 = 1 To CantEnsayos
-            Dim [ME] As New MedicionODS
+            Dim Ensayo As New MedicionODS
             ' ODM run names are a fixed 32 chars, and any padding stays in the name. ODM runs
             ' have no comments field.
-            [ME].Nombre = New String(BR.ReadChars(32))
-            [ME].Fecha = LeerFecha(BR)
-            [ME].CPM = BR.ReadInt32
-            [ME].MedicionesDePunto.Clear()
+            Ensayo.Nombre = New String(BR.ReadChars(32))
+            Ensayo.Fecha = LeerFecha(BR)
+            Ensayo.CPM = BR.ReadInt32
+            Ensayo.MedicionesDePunto.Clear()
             Dim CantMedsDePunto As Int32 = BR.ReadInt32
             'Leer los datos: Id del Punto, 
             For x As Int32 = 1 To CantMedsDePunto
@@ -453,7 +449,7 @@ Public Class Service
                 ' merged into a single MedicionDePunto.
                 Dim Punto As Int32 = BR.ReadInt32, Eje As Byte = BR.ReadByte, Amplitud As Single = BR.ReadSingle, Fase As Single = BR.ReadSingle
                 Dim MDP As New MedicionDePunto, Existente As Boolean = False
-                For Each m As MedicionDePunto In [ME].MedicionesDePunto
+                For Each m As MedicionDePunto In Ensayo.MedicionesDePunto
                     If m.Punto = Punto Then
                         MDP = m
                         Existente = True
@@ -477,10 +473,10 @@ Public Class Service
 
                 If Not Existente Then
                     MDP.Punto = Punto
-                    [ME].MedicionesDePunto.Add(MDP)
+                    Ensayo.MedicionesDePunto.Add(MDP)
                 End If
             Next
-            MedicionesODS.Add([ME])
+            MedicionesODS.Add(Ensayo)
         Next
 
 
