@@ -96,8 +96,7 @@ End Class 'ColeccionDeRegiones
 Public Class Documento
 
     Private _Regiones As New ColeccionDeRegiones
-    Private _Encabezado As New RegionEncabezado
-    Private _Encabezado1 As I_Region = _Encabezado
+    Private _Encabezado As I_Region = New RegionEncabezado
     Private _Pie As New RegionPie
     ''' <summary>
     ''' Used as the gap between the header and the first region, and around regions with
@@ -116,10 +115,10 @@ Public Class Documento
 
     Public Property Encabezado() As I_Region
         Get
-            Return Me._Encabezado1
+            Return Me._Encabezado
         End Get
         Set(ByVal value As I_Region)
-            Me._Encabezado1 = value
+            Me._Encabezado = value
         End Set
     End Property
 

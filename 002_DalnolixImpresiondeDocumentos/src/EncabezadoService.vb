@@ -225,15 +225,14 @@ Public Class EncabezadoService
             If Me.Pagina <> Pagina Then Exit Sub
 
             ' Regiones
-            Dim RegionDeImpresion As New Drawing.Region(m_R)
 
             ' Resets any transform and clips drawing to the header rectangle.
             G.Transform = New Drawing.Drawing2D.Matrix
-            G.Clip = RegionDeImpresion
+            G.Clip = New Drawing.Region(m_R)
 
             ' Logo
 
-            Dim SNoLogo As SizeF = GetDatosSize(G)
+            Dim TamañoDatos As SizeF = GetDatosSize(G)
 
             Dim Formato As New StringFormat
             Formato.Alignment = StringAlignment.Center
@@ -278,45 +277,45 @@ Public Class EncabezadoService
 
             ' Datos de la empresa
 
-            Dim PosX As Single = m_R.Right - SNoLogo.Width
+            Dim PosX As Single = m_R.Right - TamañoDatos.Width
             ' The data block sits flush right (X = right edge minus block width) and is centred
             ' vertically. Each line is centred within the block width.
-            Dim PosY As Integer = m_R.Y + (AltoLogoMaximo - SNoLogo.Height) / 2
+            Dim PosY As Integer = m_R.Y + (AltoLogoMaximo - TamañoDatos.Height) / 2
 
             If CampoPresente(m_Enc.Empresa) Then
-                Dim R As New RectangleF(PosX, PosY, SNoLogo.Width, G.MeasureString(m_Enc.Empresa, m_Fp).Height)
+                Dim R As New RectangleF(PosX, PosY, TamañoDatos.Width, G.MeasureString(m_Enc.Empresa, m_Fp).Height)
                 G.DrawString(m_Enc.Empresa, m_Fp, Brushes.Black, R, Formato)
                 ' Each line goes directly below the previous one, in the same order GetDatosSize
                 ' measured them.
                 PosY = PosY + R.Height
             End If
             If CampoPresente(m_Enc.Linea1) Then
-                Dim R As New RectangleF(PosX, PosY, SNoLogo.Width, G.MeasureString(m_Enc.Linea1, m_Fs).Height)
+                Dim R As New RectangleF(PosX, PosY, TamañoDatos.Width, G.MeasureString(m_Enc.Linea1, m_Fs).Height)
                 G.DrawString(m_Enc.Linea1, m_Fs, Brushes.Black, R, Formato)
                 PosY = PosY + R.Height
             End If
             If CampoPresente(m_Enc.Linea2) Then
-                Dim R As New RectangleF(PosX, PosY, SNoLogo.Width, G.MeasureString(m_Enc.Linea2, m_Fs).Height)
+                Dim R As New RectangleF(PosX, PosY, TamañoDatos.Width, G.MeasureString(m_Enc.Linea2, m_Fs).Height)
                 G.DrawString(m_Enc.Linea2, m_Fs, Brushes.Black, R, Formato)
                 PosY = PosY + R.Height
             End If
             If CampoPresente(m_Enc.Linea3) Then
-                Dim R As New RectangleF(PosX, PosY, SNoLogo.Width, G.MeasureString(m_Enc.Linea3, m_Fs).Height)
+                Dim R As New RectangleF(PosX, PosY, TamañoDatos.Width, G.MeasureString(m_Enc.Linea3, m_Fs).Height)
                 G.DrawString(m_Enc.Linea3, m_Fs, Brushes.Black, R, Formato)
                 PosY = PosY + R.Height
             End If
             If CampoPresente(m_Enc.Linea4) Then
-                Dim R As New RectangleF(PosX, PosY, SNoLogo.Width, G.MeasureString(m_Enc.Linea4, m_Fs).Height)
+                Dim R As New RectangleF(PosX, PosY, TamañoDatos.Width, G.MeasureString(m_Enc.Linea4, m_Fs).Height)
                 G.DrawString(m_Enc.Linea4, m_Fs, Brushes.Black, R, Formato)
                 PosY = PosY + R.Height
             End If
             If CampoPresente(m_Enc.Linea5) Then
-                Dim R As New RectangleF(PosX, PosY, SNoLogo.Width, G.MeasureString(m_Enc.Linea5, m_Fs).Height)
+                Dim R As New RectangleF(PosX, PosY, TamañoDatos.Width, G.MeasureString(m_Enc.Linea5, m_Fs).Height)
                 G.DrawString(m_Enc.Linea5, m_Fs, Brushes.Black, R, Formato)
                 PosY = PosY + R.Height
             End If
             If CampoPresente(m_Enc.Linea6) Then
-                Dim R As New RectangleF(PosX, PosY, SNoLogo.Width, G.MeasureString(m_Enc.Linea6, m_Fs).Height)
+                Dim R As New RectangleF(PosX, PosY, TamañoDatos.Width, G.MeasureString(m_Enc.Linea6, m_Fs).Height)
                 G.DrawString(m_Enc.Linea6, m_Fs, Brushes.Black, R, Formato)
                 PosY = PosY + R.Height
             End If

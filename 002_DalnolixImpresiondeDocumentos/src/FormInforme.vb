@@ -83,11 +83,10 @@ Partial Friend Class FormInforme
     
     Private Sub B_Aceptar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles B_Aceptar.Click
         Dim Encabezado As InfEncabezado
-        Dim EX As Exception
 
         Try
             CheckDatos()
-        Catch EX
+        Catch EX As Exception
             If MsgBox("Debe completar los siguientes datos:" & vbCrLf & EX.Message & vbCrLf & vbCrLf & "¿Desea continuar editandolos?" _
                     , MsgBoxStyle.Critical Or MsgBoxStyle.YesNo, Me._NombrePrograma) = MsgBoxResult.Yes Then
                 ' B_Aceptar closes the dialog with OK only once the header is saved, so the

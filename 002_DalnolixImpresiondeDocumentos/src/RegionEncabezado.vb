@@ -42,8 +42,7 @@ Public Class RegionEncabezado
     Public Sub Imprimir(ByVal G As System.Drawing.Graphics, ByVal Pagina As Integer) Implements I_Region.Imprimir
         ' Assigning G.Clip replaces any clip the caller had set, and it stays in place after this
         ' method returns. Anything drawn here that falls outside the band is cut off.
-        Dim rgn As New Region(_R)
-        G.Clip = rgn
+        G.Clip = New Region(_R)
         ' "Is Nothing" only skips this block when both strings are null. The "= Nothing" test
         ' below treats an empty string as unset too.
         If Not ((TextoCentradoInferior Is Nothing) And (TextoCentradoSuperior Is Nothing)) Then
@@ -250,8 +249,7 @@ Public Class RegionEncabezado
     Public Function GetSize(ByVal TamañoMaximo As System.Drawing.Size, ByVal G As System.Drawing.Graphics) As System.Drawing.Size Implements I_Region.GetSize
         ' The reserved height is always 40, whatever the font, images or texts. Only the width
         ' follows TamañoMaximo.
-        Dim t As New Size(TamañoMaximo.Width, ALTO_ENCABEZADO)
-        Return t
+        Return New Size(TamañoMaximo.Width, ALTO_ENCABEZADO)
     End Function
 
 End Class
