@@ -27,7 +27,7 @@ Public Class FormAcercaDe
         End Try
     End Sub
 
-    Private Sub LabelTextoVersion_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles L_Descripcion.Click
+    Private Sub L_Descripcion_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles L_Descripcion.Click
         Me.Close()
     End Sub
 

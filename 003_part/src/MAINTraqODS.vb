@@ -112,11 +112,11 @@ Public Class MAINTraqODS
         Anim.TransparenciaImagen = EnumTransparenciaImagen.Fuerte
     End Sub
 
-    Private Sub MI_CamaraSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MI_ConfigurarCamara.Click
+    Private Sub MI_ConfigurarCamara_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MI_ConfigurarCamara.Click
         Anim.ConfigurarCamara()
     End Sub
 
-    Private Sub MI_ModificarEscalas_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MI_ModificarZoom.Click
+    Private Sub MI_ModificarZoom_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MI_ModificarZoom.Click
         Anim.CambiarZoom()
     End Sub
 
@@ -146,7 +146,7 @@ Public Class MAINTraqODS
 
     End Sub
 
-    Private Sub Animator_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+    Private Sub MAINTraqODS_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         ' Runs for every form close, including the window's close box. A False from
         ' DescartarCambios keeps the window open.
         e.Cancel = Not Me.DescartarCambios("¿Desea guardar los cambios antes de salir?")
@@ -192,7 +192,7 @@ Public Class MAINTraqODS
 
     End Function
 
-    Private Sub MI_CargarMediciones_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MI_AdministrarMediciones.Click
+    Private Sub MI_AdministrarMediciones_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MI_AdministrarMediciones.Click
         Anim.AdministrarMediciones()
     End Sub
     ''' <summary>
@@ -519,7 +519,7 @@ Public Class MAINTraqODS
         ' dialog shows it.
         Pd.DefaultPageSettings.Landscape = Anim.Width > Anim.Height
 
-        'Configurartarde dialogo de impresion
+        'Configurar dialogo de impresion
         Dim PrintDiag As New System.Windows.Forms.PrintDialog
         PrintDiag.Document = Pd
         PrintDiag.AllowSelection = False
@@ -647,13 +647,13 @@ Public Class MAINTraqODS
                 Alto -= 80
             End If
 
-            Dim FAncho As Single = CSng(Ancho) / CSng(Me.Vis.Width)
-            Dim Falto As Single = CSng(Alto) / CSng(Me.Vis.Height)
+            Dim FAncho As Single = Ancho / Me.Vis.Width
+            Dim Falto As Single = Alto / Me.Vis.Height
 
             If FAncho > Falto Then
                 Return New Size(CInt(Me.Vis.Width / Me.Vis.Height * Alto), CInt(Alto))
             Else
-                Return New Size(CInt(Ancho), CInt(CSng(Ancho) * Me.Vis.Height / Me.Vis.Width))
+                Return New Size(CInt(Ancho), CInt(Ancho * Me.Vis.Height / Me.Vis.Width))
             End If
 
         End Function
@@ -665,8 +665,7 @@ Public Class MAINTraqODS
         Public Sub Imprimir(ByVal G As System.Drawing.Graphics, ByVal Pagina As Integer) Implements ImpresiondeDocumentos.I_Region.Imprimir
             If Pagina = Me.Pagina Then
                 G.Clip = New Region(Me.RegionDeImpresion)
-                Dim R = New RectangleF(RegionDeImpresion.X, RegionDeImpresion.Y, RegionDeImpresion.Width, RegionDeImpresion.Height)
-                Me.Vis.ImprimirGrafico(G, R)
+                Me.Vis.ImprimirGrafico(G, RegionDeImpresion)
             End If
         End Sub
 
