@@ -146,9 +146,9 @@ Public Class MedicionesTests
         P.SetSentidoX(True, -1)
         Dim PP As New ClsPuntoPantalla(P, Vista)
         PP.Medicion = New MedicionDePunto With {.Amp_X = 2, .Fase_X = 30, .Amp_Y = 3}
-        Assert.Equal(Transforma.r(10, 0, 0, Vista), PP.DeltaDinamico(0))
+        Assert.Equal(Transforma.Proyectar(10, 0, 0, Vista), PP.DeltaDinamico(0))
         Dim En90 As PointF = PP.DeltaDinamico(90)
-        Dim Esperado As PointF = Transforma.r(CSng(-20 * Math.Sin(Math.PI / 3)), 0, 0, Vista)
+        Dim Esperado As PointF = Transforma.Proyectar(CSng(-20 * Math.Sin(Math.PI / 3)), 0, 0, Vista)
         Assert.Equal(Esperado.X, En90.X, 3)
         Assert.Equal(Esperado.Y, En90.Y, 3)
         PP.Medicion = Nothing

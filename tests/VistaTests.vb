@@ -50,7 +50,7 @@ Public Class VistaTests
     End Sub
 
     ''' <summary>
-    ''' One unit along each world axis, as Transforma.r puts it on screen (Y up).
+    ''' One unit along each world axis, as Transforma.Proyectar puts it on screen (Y up).
     ''' </summary>
     <Fact>
     Public Sub LosVectoresDeLosEjesSiguenALosAngulos()

@@ -474,7 +474,7 @@ Partial Public Class Animador3D
         End Try
     End Sub
 
-    Private Function GetProgramTitle1() As String
+    Private Function GetProgramTitle() As String
         Return "MAINTraq ODS"
     End Function
 

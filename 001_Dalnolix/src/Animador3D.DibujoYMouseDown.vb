@@ -90,7 +90,7 @@ Partial Public Class Animador3D
             'Selección multiple
             If (ModoOperacion = EnuModoOperacion.Seleccionar Or ModoOperacion = EnuModoOperacion.Mover) And V2_Seleccionando Then
                 ' Only the pan offset is added here, not the centre. The click that starts the
-                ' rectangle is stored with the pan offset already removed (see PB_MouseDown), so
+                ' rectangle is stored with the pan offset already removed (see Animador3D_MouseDown), so
                 ' adding it back puts the rectangle under the cursor.
                 G.Transform = New Drawing2D.Matrix(1, 0, 0, 1, Vista.OffsetX, Vista.OffsetY)
                 ' Each channel is inverted so the rectangle contrasts with the background. For
@@ -201,7 +201,7 @@ Partial Public Class Animador3D
         G.Transform = New Drawing2D.Matrix(1, 0, 0, 1, 0, 0)
     End Sub
 
-    Private Sub PB_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub Animador3D_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         ' Guards against a nested paint while one is running. In design mode it always paints.
         If Me.DesignMode = False AndAlso V2_DibujandoControl Then
             Exit Sub
@@ -237,7 +237,7 @@ Partial Public Class Animador3D
         End If
     End Sub
 
-    Private Sub PB_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
+    Private Sub Animador3D_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
         ' Selection and drawing get coordinates with the pan offset removed. Rotation and
         ' translation get raw coordinates because they store the raw click position.
         Dim E2 As New MouseEventArgs(e.Button, e.Clicks, e.X - Vista.OffsetX, e.Y - Vista.OffsetY, e.Delta)
@@ -300,20 +300,20 @@ Partial Public Class Animador3D
                         V2_PuntosSeleccionadosMovidos = New ArrayList
                         V2_PuntosSeleccionadosBackUp = New ArrayList
                     End If
-                    Dim p2 As ClsPuntoPantalla
-                    For Each p2 In Me.PuntosSeleccionados
-                        V2_PuntosSeleccionadosMovidos.Add(p2)
-                        V2_PuntosSeleccionadosBackUp.Add(p2.Clone)
-                    Next p2
+                    Dim PuntoSel As ClsPuntoPantalla
+                    For Each PuntoSel In Me.PuntosSeleccionados
+                        V2_PuntosSeleccionadosMovidos.Add(PuntoSel)
+                        V2_PuntosSeleccionadosBackUp.Add(PuntoSel.Clone)
+                    Next PuntoSel
                     If Not V2_VinculoSeleccionado Is Nothing Then
                         Dim VinculoPuntoA As Boolean = False
                         Dim VinculoPuntoB As Boolean = False
-                        Dim p3 As ClsPuntoPantalla
-                        For Each p3 In V2_PuntosSeleccionadosMovidos
-                            If p3 Is V2_VinculoSeleccionado.PuntoA Then
+                        Dim PuntoMovido As ClsPuntoPantalla
+                        For Each PuntoMovido In V2_PuntosSeleccionadosMovidos
+                            If PuntoMovido Is V2_VinculoSeleccionado.PuntoA Then
                                 VinculoPuntoA = True
                             End If
-                            If p3 Is V2_VinculoSeleccionado.PuntoB Then
+                            If PuntoMovido Is V2_VinculoSeleccionado.PuntoB Then
                                 VinculoPuntoB = True
                             End If
                         Next
@@ -388,11 +388,11 @@ Partial Public Class Animador3D
 
                 V2_PuntosSeleccionadosMovidos = New ArrayList
                 V2_PuntosSeleccionadosBackUp = New ArrayList
-                Dim p4 As ClsPuntoPantalla
-                For Each p4 In Me.PuntosSeleccionados
-                    V2_PuntosSeleccionadosMovidos.Add(p4)
-                    V2_PuntosSeleccionadosBackUp.Add(p4.Clone)
-                Next p4
+                Dim PuntoSel As ClsPuntoPantalla
+                For Each PuntoSel In Me.PuntosSeleccionados
+                    V2_PuntosSeleccionadosMovidos.Add(PuntoSel)
+                    V2_PuntosSeleccionadosBackUp.Add(PuntoSel.Clone)
+                Next PuntoSel
             End If
         End If
     End Sub
@@ -439,7 +439,7 @@ Partial Public Class Animador3D
     End Sub
 #End Region
 
-    Private Sub PB_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp
+    Private Sub Animador3D_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp
         Dim E2 As New MouseEventArgs(e.Button, e.Clicks, e.X - Vista.OffsetX, e.Y - Vista.OffsetY, e.Delta)
 
         Select Case ModoOperacion

@@ -59,7 +59,7 @@ Partial Public Class Animador3D
     ''' <summary>
     ''' Picks a 3D position for a label near the cursor. It anchors on the screen point closest to
     ''' the mouse and expresses the mouse offset as a move within the XY, XZ or YZ plane through
-    ''' that point. With no points at all, the cursor is mapped back with Transforma.rAnti.
+    ''' that point. With no points at all, the cursor is mapped back with Transforma.Desproyectar.
     ''' </summary>
     Private Function GetPuntoEtiqueta(ByVal MouseX As Integer, ByVal MouseY As Integer) As ClsPuntoPantalla
 
@@ -88,7 +88,7 @@ Partial Public Class Animador3D
             End If
         Next
 
-        If PuntoSeleccionadoPresentacion Is Nothing Then Return Transforma.rAnti(MouseX, MouseY, Vista)
+        If PuntoSeleccionadoPresentacion Is Nothing Then Return Transforma.Desproyectar(MouseX, MouseY, Vista)
 
         ' These are points one unit from the camera along each world axis. Their projected screen
         ' positions form the columns of the systems fitted below.
@@ -236,7 +236,7 @@ Partial Public Class Animador3D
 
         ' Reached when none of the plane fits succeeded.
         If PuntoEtiqueta Is Nothing Then
-            PuntoEtiqueta = Transforma.rAnti(MouseX, MouseY, Vista)
+            PuntoEtiqueta = Transforma.Desproyectar(MouseX, MouseY, Vista)
         End If
 
         Return PuntoEtiqueta

@@ -271,7 +271,7 @@ Inherits GraficadorBase
 
     End Sub
 
-    Private Sub PB_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
+    Private Sub Animador3D_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
 
         ' Drawing and selection hit-test against figure positions, so they get coordinates with
         ' the pan offset removed. Rotation and panning use only deltas between events.
@@ -511,7 +511,7 @@ Inherits GraficadorBase
 
         'Punto sin considerar ninguna condición por lo tanto no existe y es sobre el plano
         Dim PuntoDefault As New ClsPuntoAlineado
-        PuntoDefault.PuntoMouse = Transforma.rAnti(MouseX, MouseY, Vista)
+        PuntoDefault.PuntoMouse = Transforma.Desproyectar(MouseX, MouseY, Vista)
         Return PuntoDefault
 
     End Function

@@ -105,7 +105,7 @@ Partial Public Class Animador3D
 
     Private DeltaAnimacion As EnuVelocidadAnimacion = EnuVelocidadAnimacion.Normal
 
-    'Nueva Variable Global que define el Modo de Operación ( EnuModoOperacionente rápido. Dibujar "D", Seleccionar "S", Desplazar "T", Rotar "R", etc.-
+    'Nueva Variable Global que define el Modo de Operación (acceso rápido: Dibujar "D", Seleccionar "S", Desplazar "T", Rotar "R", etc.-
     Private _ModoOperacion As EnuModoOperacion = EnuModoOperacion.Seleccionar
 
     Private T00 As Integer = 0
@@ -188,7 +188,7 @@ Partial Public Class Animador3D
 
 #End Region
 
-#Region "Teclas 2015-04-20"
+#Region "Teclas"
 
     Private Const LETRA_DIBUJAR As Keys = Keys.D
     Private Const LETRA_SELECCIONAR As Keys = Keys.S

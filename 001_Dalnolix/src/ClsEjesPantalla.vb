@@ -71,12 +71,12 @@ Friend Class ClsEjesPantalla
     ''' only with rotation. Every negative end is the same origin point.
     ''' </summary>
     Public Sub CalcularEjes()
-        Me._Xpos = Transforma.r(PARAMETROS.LARGO_EJE, 0, 0, Me.Vista)
-        Me._Xneg = Transforma.r(0, 0, 0, Me.Vista)
-        Me._Ypos = Transforma.r(0, PARAMETROS.LARGO_EJE, 0, Me.Vista)
-        Me._Yneg = Transforma.r(0, 0, 0, Me.Vista)
-        Me._Zpos = Transforma.r(0, 0, PARAMETROS.LARGO_EJE, Me.Vista)
-        Me._Zneg = Transforma.r(0, 0, 0, Me.Vista)
+        Me._Xpos = Transforma.Proyectar(PARAMETROS.LARGO_EJE, 0, 0, Me.Vista)
+        Me._Xneg = Transforma.Proyectar(0, 0, 0, Me.Vista)
+        Me._Ypos = Transforma.Proyectar(0, PARAMETROS.LARGO_EJE, 0, Me.Vista)
+        Me._Yneg = Transforma.Proyectar(0, 0, 0, Me.Vista)
+        Me._Zpos = Transforma.Proyectar(0, 0, PARAMETROS.LARGO_EJE, Me.Vista)
+        Me._Zneg = Transforma.Proyectar(0, 0, 0, Me.Vista)
     End Sub
 #End Region
 

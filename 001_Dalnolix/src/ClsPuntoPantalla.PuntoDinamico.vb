@@ -13,7 +13,7 @@ Partial Friend Class ClsPuntoPantalla
             If Me.P.HayMedY Then DY = Me.P.SentidoY * Me._Medicion.Amp_Y * Me.Vista.ZoomDinamicoY * Armonico(T0, Me._Medicion.Fase_Y)
             If Me.P.HayMedZ Then DZ = Me.P.SentidoZ * Me._Medicion.Amp_Z * Me.Vista.ZoomDinamicoZ * Armonico(T0, Me._Medicion.Fase_Z)
         End If
-        Me._PuntoDin = Transforma.r(DX, DY, DZ, Me.Vista)
+        Me._PuntoDin = Transforma.Proyectar(DX, DY, DZ, Me.Vista)
     End Sub
 
     Private Shared Function Armonico(ByVal T0 As Integer, ByVal Fase As Single) As Single

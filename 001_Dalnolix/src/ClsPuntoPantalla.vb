@@ -191,16 +191,16 @@ Partial Friend Class ClsPuntoPantalla
         ' Each axis is offset from the camera and scaled by SemiEjeMenor * Zoom / AMP_EST_MAX. For
         ' example, an offset of 25000 with SemiEjeMenor 200 and Zoom 1 gives 100 before
         ' projection.
-        Me._PuntoEst = Transforma.r((Me.P.X - Me.Vista.CamaraX) * Me.Vista.SemiEjeMenor * Me.Vista.ZoomX / PARAMETROS.AMP_EST_MAX, (Me.P.Y - Me.Vista.CamaraY) * Me.Vista.SemiEjeMenor * Me.Vista.ZoomY / PARAMETROS.AMP_EST_MAX, (Me.P.Z - Me.Vista.CamaraZ) * Me.Vista.SemiEjeMenor * Me.Vista.ZoomZ / PARAMETROS.AMP_EST_MAX, Me.Vista)
+        Me._PuntoEst = Transforma.Proyectar((Me.P.X - Me.Vista.CamaraX) * Me.Vista.SemiEjeMenor * Me.Vista.ZoomX / PARAMETROS.AMP_EST_MAX, (Me.P.Y - Me.Vista.CamaraY) * Me.Vista.SemiEjeMenor * Me.Vista.ZoomY / PARAMETROS.AMP_EST_MAX, (Me.P.Z - Me.Vista.CamaraZ) * Me.Vista.SemiEjeMenor * Me.Vista.ZoomZ / PARAMETROS.AMP_EST_MAX, Me.Vista)
         ' The direction end adds LARGO_SENTIDO * Sentido after scaling, so the arrow length does
         ' not change with zoom. A direction without a measurement keeps its previous value, which
         ' is (0,0) until first set.
         If Me.P.HayMedX Then _
-            Me._PuntoSenX = Transforma.r((Me.P.X - Me.Vista.CamaraX) * Me.Vista.SemiEjeMenor * Me.Vista.ZoomX / PARAMETROS.AMP_EST_MAX + CSng(PARAMETROS.LARGO_SENTIDO * Me.P.SentidoX), (Me.P.Y - Me.Vista.CamaraY) * Me.Vista.SemiEjeMenor * Me.Vista.ZoomY / PARAMETROS.AMP_EST_MAX, (Me.P.Z - Me.Vista.CamaraZ) * Me.Vista.SemiEjeMenor * Me.Vista.ZoomZ / PARAMETROS.AMP_EST_MAX, Me.Vista)
+            Me._PuntoSenX = Transforma.Proyectar((Me.P.X - Me.Vista.CamaraX) * Me.Vista.SemiEjeMenor * Me.Vista.ZoomX / PARAMETROS.AMP_EST_MAX + CSng(PARAMETROS.LARGO_SENTIDO * Me.P.SentidoX), (Me.P.Y - Me.Vista.CamaraY) * Me.Vista.SemiEjeMenor * Me.Vista.ZoomY / PARAMETROS.AMP_EST_MAX, (Me.P.Z - Me.Vista.CamaraZ) * Me.Vista.SemiEjeMenor * Me.Vista.ZoomZ / PARAMETROS.AMP_EST_MAX, Me.Vista)
         If Me.P.HayMedY Then _
-            Me._PuntoSenY = Transforma.r((Me.P.X - Me.Vista.CamaraX) * Me.Vista.SemiEjeMenor * Me.Vista.ZoomX / PARAMETROS.AMP_EST_MAX, (Me.P.Y - Me.Vista.CamaraY) * Me.Vista.SemiEjeMenor * Me.Vista.ZoomY / PARAMETROS.AMP_EST_MAX + CSng(PARAMETROS.LARGO_SENTIDO * Me.P.SentidoY), (Me.P.Z - Me.Vista.CamaraZ) * Me.Vista.SemiEjeMenor * Me.Vista.ZoomZ / PARAMETROS.AMP_EST_MAX, Me.Vista)
+            Me._PuntoSenY = Transforma.Proyectar((Me.P.X - Me.Vista.CamaraX) * Me.Vista.SemiEjeMenor * Me.Vista.ZoomX / PARAMETROS.AMP_EST_MAX, (Me.P.Y - Me.Vista.CamaraY) * Me.Vista.SemiEjeMenor * Me.Vista.ZoomY / PARAMETROS.AMP_EST_MAX + CSng(PARAMETROS.LARGO_SENTIDO * Me.P.SentidoY), (Me.P.Z - Me.Vista.CamaraZ) * Me.Vista.SemiEjeMenor * Me.Vista.ZoomZ / PARAMETROS.AMP_EST_MAX, Me.Vista)
         If Me.P.HayMedZ Then _
-            Me._PuntoSenZ = Transforma.r((Me.P.X - Me.Vista.CamaraX) * Me.Vista.SemiEjeMenor * Me.Vista.ZoomX / PARAMETROS.AMP_EST_MAX, (Me.P.Y - Me.Vista.CamaraY) * Me.Vista.SemiEjeMenor * Me.Vista.ZoomY / PARAMETROS.AMP_EST_MAX, (Me.P.Z - Me.Vista.CamaraZ) * Me.Vista.SemiEjeMenor * Me.Vista.ZoomZ / PARAMETROS.AMP_EST_MAX + CSng(PARAMETROS.LARGO_SENTIDO * Me.P.SentidoZ), Me.Vista)
+            Me._PuntoSenZ = Transforma.Proyectar((Me.P.X - Me.Vista.CamaraX) * Me.Vista.SemiEjeMenor * Me.Vista.ZoomX / PARAMETROS.AMP_EST_MAX, (Me.P.Y - Me.Vista.CamaraY) * Me.Vista.SemiEjeMenor * Me.Vista.ZoomY / PARAMETROS.AMP_EST_MAX, (Me.P.Z - Me.Vista.CamaraZ) * Me.Vista.SemiEjeMenor * Me.Vista.ZoomZ / PARAMETROS.AMP_EST_MAX + CSng(PARAMETROS.LARGO_SENTIDO * Me.P.SentidoZ), Me.Vista)
     End Sub
 #End Region
 

@@ -409,7 +409,7 @@ Partial Friend Class ConfigVista
         ' Each axis term is -Camara * SemiEjeMenor * Zoom / 50000. For example, CamaraX=10,
         ' SemiEjeMenor=300 and ZoomX=100 give -10*300*100/50000 = -6. Changing the 50000 divisor
         ' rescales how far the camera moves the centre.
-        _CentroPantalla = Transforma.r(-CamaraX * SemiEjeMenor * ZoomX / 50000.0F, -CamaraY * SemiEjeMenor * ZoomY / 50000.0F, -CamaraZ * SemiEjeMenor * ZoomZ / 50000.0F, Me)
+        _CentroPantalla = Transforma.Proyectar(-CamaraX * SemiEjeMenor * ZoomX / 50000.0F, -CamaraY * SemiEjeMenor * ZoomY / 50000.0F, -CamaraZ * SemiEjeMenor * ZoomZ / 50000.0F, Me)
 
     End Sub
 End Class

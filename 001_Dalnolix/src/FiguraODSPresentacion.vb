@@ -713,7 +713,7 @@ Friend Class FiguraODSPresentacion
             Dim xMax As Single = -100000
             Dim Entra As Boolean = True
             For Each P As Punto In Puntos
-                Dim tP As PointF = Transforma.r((P.X - Vista.CamaraX) * Vista.SemiEjeMenor * Zoom / 50000, (P.Y - Vista.CamaraY) * Vista.SemiEjeMenor * Zoom / 50000, (P.Z - Vista.CamaraZ) * Vista.SemiEjeMenor * Zoom / 50000, Vista)
+                Dim tP As PointF = Transforma.Proyectar((P.X - Vista.CamaraX) * Vista.SemiEjeMenor * Zoom / 50000, (P.Y - Vista.CamaraY) * Vista.SemiEjeMenor * Zoom / 50000, (P.Z - Vista.CamaraZ) * Vista.SemiEjeMenor * Zoom / 50000, Vista)
                 tP.X = tP.X + CentroX
                 ' Screen Y grows downward, so the projected Y is subtracted from the centre.
                 tP.Y = CentroY - tP.Y
@@ -752,13 +752,13 @@ Friend Class FiguraODSPresentacion
                         ZoomSQ = 10000
                         Exit While
                     End If
-                    Dim px As PointF = Transforma.r((PuntoSuperior.X - Vista.CamaraX) * Vista.SemiEjeMenor * Zoom / 50000, (PuntoSuperior.Y - Vista.CamaraY) * Vista.SemiEjeMenor * Zoom / 50000, (PuntoSuperior.Z - Vista.CamaraZ) * Vista.SemiEjeMenor * Zoom / 50000, Vista)
+                    Dim px As PointF = Transforma.Proyectar((PuntoSuperior.X - Vista.CamaraX) * Vista.SemiEjeMenor * Zoom / 50000, (PuntoSuperior.Y - Vista.CamaraY) * Vista.SemiEjeMenor * Zoom / 50000, (PuntoSuperior.Z - Vista.CamaraZ) * Vista.SemiEjeMenor * Zoom / 50000, Vista)
                     Entra = Entra And R.Contains(CentroX + px.X, CentroY - px.Y)
-                    px = Transforma.r((PuntoInferior.X - Vista.CamaraX) * Vista.SemiEjeMenor * Zoom / 50000, (PuntoInferior.Y - Vista.CamaraY) * Vista.SemiEjeMenor * Zoom / 50000, (PuntoInferior.Z - Vista.CamaraZ) * Vista.SemiEjeMenor * Zoom / 50000, Vista)
+                    px = Transforma.Proyectar((PuntoInferior.X - Vista.CamaraX) * Vista.SemiEjeMenor * Zoom / 50000, (PuntoInferior.Y - Vista.CamaraY) * Vista.SemiEjeMenor * Zoom / 50000, (PuntoInferior.Z - Vista.CamaraZ) * Vista.SemiEjeMenor * Zoom / 50000, Vista)
                     Entra = Entra And R.Contains(CentroX + px.X, CentroY - px.Y)
-                    px = Transforma.r((PuntoDerecha.X - Vista.CamaraX) * Vista.SemiEjeMenor * Zoom / 50000, (PuntoDerecha.Y - Vista.CamaraY) * Vista.SemiEjeMenor * Zoom / 50000, (PuntoDerecha.Z - Vista.CamaraZ) * Vista.SemiEjeMenor * Zoom / 50000, Vista)
+                    px = Transforma.Proyectar((PuntoDerecha.X - Vista.CamaraX) * Vista.SemiEjeMenor * Zoom / 50000, (PuntoDerecha.Y - Vista.CamaraY) * Vista.SemiEjeMenor * Zoom / 50000, (PuntoDerecha.Z - Vista.CamaraZ) * Vista.SemiEjeMenor * Zoom / 50000, Vista)
                     Entra = Entra And R.Contains(CentroX + px.X, CentroY - px.Y)
-                    px = Transforma.r((PuntoIzquierda.X - Vista.CamaraX) * Vista.SemiEjeMenor * Zoom / 50000, (PuntoIzquierda.Y - Vista.CamaraY) * Vista.SemiEjeMenor * Zoom / 50000, (PuntoIzquierda.Z - Vista.CamaraZ) * Vista.SemiEjeMenor * Zoom / 50000, Vista)
+                    px = Transforma.Proyectar((PuntoIzquierda.X - Vista.CamaraX) * Vista.SemiEjeMenor * Zoom / 50000, (PuntoIzquierda.Y - Vista.CamaraY) * Vista.SemiEjeMenor * Zoom / 50000, (PuntoIzquierda.Z - Vista.CamaraZ) * Vista.SemiEjeMenor * Zoom / 50000, Vista)
                     Entra = Entra And R.Contains(CentroX + px.X, CentroY - px.Y)
                 End While
                 Vista.ZoomX = Math.Max(Math.Min(ZoomSQ * 0.95, 10000), 1)
@@ -774,13 +774,13 @@ Friend Class FiguraODSPresentacion
                         Exit While
                     End If
                     Entra = True
-                    Dim px As PointF = Transforma.r((PuntoSuperior.X - Vista.CamaraX) * Vista.SemiEjeMenor * Zoom / 50000, (PuntoSuperior.Y - Vista.CamaraY) * Vista.SemiEjeMenor * Zoom / 50000, (PuntoSuperior.Z - Vista.CamaraZ) * Vista.SemiEjeMenor * Zoom / 50000, Vista)
+                    Dim px As PointF = Transforma.Proyectar((PuntoSuperior.X - Vista.CamaraX) * Vista.SemiEjeMenor * Zoom / 50000, (PuntoSuperior.Y - Vista.CamaraY) * Vista.SemiEjeMenor * Zoom / 50000, (PuntoSuperior.Z - Vista.CamaraZ) * Vista.SemiEjeMenor * Zoom / 50000, Vista)
                     Entra = Entra And R.Contains(CentroX + px.X, CentroY - px.Y)
-                    px = Transforma.r((PuntoInferior.X - Vista.CamaraX) * Vista.SemiEjeMenor * Zoom / 50000, (PuntoInferior.Y - Vista.CamaraY) * Vista.SemiEjeMenor * Zoom / 50000, (PuntoInferior.Z - Vista.CamaraZ) * Vista.SemiEjeMenor * Zoom / 50000, Vista)
+                    px = Transforma.Proyectar((PuntoInferior.X - Vista.CamaraX) * Vista.SemiEjeMenor * Zoom / 50000, (PuntoInferior.Y - Vista.CamaraY) * Vista.SemiEjeMenor * Zoom / 50000, (PuntoInferior.Z - Vista.CamaraZ) * Vista.SemiEjeMenor * Zoom / 50000, Vista)
                     Entra = Entra And R.Contains(CentroX + px.X, CentroY - px.Y)
-                    px = Transforma.r((PuntoDerecha.X - Vista.CamaraX) * Vista.SemiEjeMenor * Zoom / 50000, (PuntoDerecha.Y - Vista.CamaraY) * Vista.SemiEjeMenor * Zoom / 50000, (PuntoDerecha.Z - Vista.CamaraZ) * Vista.SemiEjeMenor * Zoom / 50000, Vista)
+                    px = Transforma.Proyectar((PuntoDerecha.X - Vista.CamaraX) * Vista.SemiEjeMenor * Zoom / 50000, (PuntoDerecha.Y - Vista.CamaraY) * Vista.SemiEjeMenor * Zoom / 50000, (PuntoDerecha.Z - Vista.CamaraZ) * Vista.SemiEjeMenor * Zoom / 50000, Vista)
                     Entra = Entra And R.Contains(CentroX + px.X, CentroY - px.Y)
-                    px = Transforma.r((PuntoIzquierda.X - Vista.CamaraX) * Vista.SemiEjeMenor * Zoom / 50000, (PuntoIzquierda.Y - Vista.CamaraY) * Vista.SemiEjeMenor * Zoom / 50000, (PuntoIzquierda.Z - Vista.CamaraZ) * Vista.SemiEjeMenor * Zoom / 50000, Vista)
+                    px = Transforma.Proyectar((PuntoIzquierda.X - Vista.CamaraX) * Vista.SemiEjeMenor * Zoom / 50000, (PuntoIzquierda.Y - Vista.CamaraY) * Vista.SemiEjeMenor * Zoom / 50000, (PuntoIzquierda.Z - Vista.CamaraZ) * Vista.SemiEjeMenor * Zoom / 50000, Vista)
                     Entra = Entra And R.Contains(CentroX + px.X, CentroY - px.Y)
 
                     Vista.ZoomX = Math.Max(Math.Min(Zoom * 0.95, 10000), 1)

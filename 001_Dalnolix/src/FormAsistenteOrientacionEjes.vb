@@ -269,7 +269,7 @@ Public Class FormAsistenteOrientacionEjes
     End Sub
 
     ''' <summary>
-    ''' Screen directions of world X and Z under AnguloTita and AnguloPhi, as Transforma.r projects
+    ''' Screen directions of world X and Z under AnguloTita and AnguloPhi, as Transforma.Proyectar projects
     ''' one unit along each, made unit length in the Y-up frame of the axis marker.
     ''' </summary>
     Private Sub CalcularVectores()

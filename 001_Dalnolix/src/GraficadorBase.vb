@@ -44,7 +44,7 @@ Public Class GraficadorBase
         End If
     End Sub
 
-    Private Sub PBb_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub GraficadorBase_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
 
         ' The first resize draws at once instead of waiting for the timer.
         If Me.FormCreado = False Then

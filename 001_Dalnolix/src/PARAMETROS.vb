@@ -1,6 +1,6 @@
 Friend Class PARAMETROS
     ''' <summary>
-    ''' Bound applied by Transforma.rAnti to every coordinate it returns.
+    ''' Bound applied by Transforma.Desproyectar to every coordinate it returns.
     ''' </summary>
     Public Const MAXIMUM_VALUE_PUNTOS As Integer = 10000
 

@@ -7,7 +7,7 @@ Friend Class Transforma
     ''' |CosenoTita|) / PROPORCION. For example, CosenoTita 0.6 and SenoTita 0.8 give 0.8 * 0.6 /
     ''' 1.2 = 0.4.
     ''' </summary>
-    Friend Shared Function r(ByVal X As Single, ByVal Y As Single, ByVal Z As Single, ByVal Vista As ConfigVista) As System.Drawing.PointF
+    Friend Shared Function Proyectar(ByVal X As Single, ByVal Y As Single, ByVal Z As Single, ByVal Vista As ConfigVista) As System.Drawing.PointF
         Dim Xx As Single
         Dim Xy As Single = 0
         Dim Xz As Single
@@ -21,15 +21,14 @@ Friend Class Transforma
         Xx = -Vista.SenoPhi * X
         Yx = Vista.CosenoPhi * Vista.SenoTita * (PARAMETROS.PROPORCION - Math.Abs(Vista.CosenoTita)) * (X / PARAMETROS.PROPORCION)
 
-        Dim PP As New PointF(Xx + Xy + Xz, Yx + Yy + Yz)
-        Return PP
+        Return New PointF(Xx + Xy + Xz, Yx + Yy + Yz)
     End Function
     ''' <summary>
-    ''' Inverts r for a click by fixing one world coordinate. Y = 0 when SenoTita is not near zero.
+    ''' Inverts Proyectar for a click by fixing one world coordinate. Y = 0 when SenoTita is not near zero.
     ''' Z stays at its default 0 when only SenoTita is near zero. X = 0 when both sines are near
     ''' zero. The 0.0001 limits keep division away from near-zero sines.
     ''' </summary>
-    Friend Shared Function rAnti(ByVal X As Single, ByVal Y As Single, ByVal Vista As ConfigVista) As ClsPuntoPantalla
+    Friend Shared Function Desproyectar(ByVal X As Single, ByVal Y As Single, ByVal Vista As ConfigVista) As ClsPuntoPantalla
         Dim A1, A2, Xant, Yant, Zant As Single
         Dim P As New Entity.Punto
         A1 = Vista.CosenoPhi * Vista.SenoTita * (PARAMETROS.PROPORCION - Math.Abs(Vista.CosenoTita)) / PARAMETROS.PROPORCION
@@ -86,7 +85,6 @@ Friend Class Transforma
         P.X = Math.Min(PARAMETROS.MAXIMUM_VALUE_PUNTOS, Math.Max(-PARAMETROS.MAXIMUM_VALUE_PUNTOS, Math.Round(Xant)))
         P.Y = Math.Min(PARAMETROS.MAXIMUM_VALUE_PUNTOS, Math.Max(-PARAMETROS.MAXIMUM_VALUE_PUNTOS, Math.Round(Yant)))
         P.Z = Math.Min(PARAMETROS.MAXIMUM_VALUE_PUNTOS, Math.Max(-PARAMETROS.MAXIMUM_VALUE_PUNTOS, Math.Round(Zant)))
-        Dim PP As New ClsPuntoPantalla(P, Vista)
-        Return PP
+        Return New ClsPuntoPantalla(P, Vista)
     End Function
 End Class
