@@ -414,7 +414,7 @@ Partial Public Class Animador3D
     ''' </summary>
     Private Function GetMatrizSinI_J(ByVal M(,) As Double, ByVal i As Integer, ByVal j As Integer) As Double(,)
         Dim Orden As Integer = M.GetLength(0)
-        Dim MatrizICacatada(Orden - 2, Orden - 2) As Double
+        Dim MatrizReducida(Orden - 2, Orden - 2) As Double
         If Orden = 1 Then
             Return Nothing
         End If
@@ -426,7 +426,7 @@ Partial Public Class Animador3D
                 jj = 0
                 For p = 0 To Orden - 1
                     If p <> j Then
-                        MatrizICacatada(ii, jj) = M(k, p)
+                        MatrizReducida(ii, jj) = M(k, p)
                         jj += 1
                     End If
                 Next
@@ -434,7 +434,7 @@ Partial Public Class Animador3D
             End If
         Next
 
-        Return MatrizICacatada
+        Return MatrizReducida
     End Function
 
 #End Region

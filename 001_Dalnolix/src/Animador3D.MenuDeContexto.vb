@@ -23,33 +23,33 @@ Partial Public Class Animador3D
 
     Private Sub DeleteVinculo(ByVal PA As Punto, ByVal PB As Punto)
 
-        Dim Velim As Vinculo = Nothing
+        Dim VinculoAEliminar As Vinculo = Nothing
         For Each V As Vinculo In figura.Vinculos
             If V.PuntoA Is PA And V.PuntoB Is PB Then
-                Velim = V
+                VinculoAEliminar = V
                 ' Only the first matching link is removed. Leaving the loop also keeps the removal
                 ' outside the enumeration.
                 Exit For
             ElseIf V.PuntoB Is PA And V.PuntoA Is PB Then
-                Velim = V
+                VinculoAEliminar = V
                 Exit For
             End If
         Next
-        If Velim IsNot Nothing Then
-            figura.Vinculos.Remove(Velim)
+        If VinculoAEliminar IsNot Nothing Then
+            figura.Vinculos.Remove(VinculoAEliminar)
         End If
     End Sub
 
     Private Sub DeleteVinculos(ByVal P As Punto)
-        Dim Colvin As New ColeccionDeVinculos
+        Dim VinculosAEliminar As New ColeccionDeVinculos
         For Each V As Vinculo In figura.Vinculos
             ' Matching links are collected first and removed afterwards, so figura.Vinculos is not
             ' changed while it is being enumerated.
             If V.PuntoA Is P Or V.PuntoB Is P Then
-                Colvin.Add(V)
+                VinculosAEliminar.Add(V)
             End If
         Next
-        For Each V As Vinculo In Colvin
+        For Each V As Vinculo In VinculosAEliminar
             figura.Vinculos.Remove(V)
         Next
     End Sub
@@ -219,10 +219,10 @@ Partial Public Class Animador3D
     ''' Each coordinate is clamped to the range -10000 to 10000; for example, 10250 becomes 10000.
     ''' </summary>
     Private Function ValidarCoordenadasPunto(ByVal Valor As Single) As Single
-        If Valor < -10000 Then
-            Return -10000
-        ElseIf Valor > 10000 Then
-            Return 10000
+        If Valor < -PARAMETROS.MAXIMUM_VALUE_PUNTOS Then
+            Return -PARAMETROS.MAXIMUM_VALUE_PUNTOS
+        ElseIf Valor > PARAMETROS.MAXIMUM_VALUE_PUNTOS Then
+            Return PARAMETROS.MAXIMUM_VALUE_PUNTOS
         End If
         Return Valor
     End Function
@@ -376,8 +376,8 @@ Partial Public Class Animador3D
 
             ' The direct link is removed first; the chain P1, new points, P2 replaces it.
             DeleteVinculo(P1, P2)
-            Dim Cole As New ColeccionDePuntos
-            Dim Colvin As New ColeccionDeVinculos
+            Dim NuevosPuntos As New ColeccionDePuntos
+            Dim NuevosVinculos As New ColeccionDeVinculos
             Dim IDC As Integer = BuscarMaxIdLibre()
             Dim NC As Integer = BuscarMaxNumeroLibre()
             Dim N1 As Boolean = False
@@ -411,16 +411,16 @@ Partial Public Class Animador3D
                 PV.X = P1.X + IX
                 PV.Y = P1.Y + iy
                 PV.Z = P1.Z + IZ
-                Cole.Add(PV)
-                Colvin.Add(New Vinculo(P1, PV))
+                NuevosPuntos.Add(PV)
+                NuevosVinculos.Add(New Vinculo(P1, PV))
                 P1 = PV
             Next
             ' Closes the chain from the last new point to the other end.
-            Colvin.Add(New Vinculo(P2, PV))
+            NuevosVinculos.Add(New Vinculo(P2, PV))
             If N1 Then
                 P2.Numero = PV.Numero + 1
             End If
-            Figura.AgregarMuchosPuntos(Cole, Colvin)
+            Figura.AgregarMuchosPuntos(NuevosPuntos, NuevosVinculos)
 
             Cursor = Cu
             V2_VinculoSeleccionado = Nothing
@@ -459,8 +459,8 @@ Partial Public Class Animador3D
             End If
 
             Dim I1 As Integer = 0
-            Dim Cole As New ColeccionDePuntos
-            Dim Colvin As New ColeccionDeVinculos
+            Dim NuevosPuntos As New ColeccionDePuntos
+            Dim NuevosVinculos As New ColeccionDeVinculos
             Dim P As Punto
             ' CP1 ends up with CantidadPuntos1 + 1 points. With 4, the new points sit at 1/4, 2/4
             ' and 3/4 of the way from PA to PB.
@@ -479,7 +479,7 @@ Partial Public Class Animador3D
                 P.Y = PA.Y + iy1 * I
                 P.Z = PA.Z + IZ1 * I
                 CP1.Add(P)
-                Cole.Add(P)
+                NuevosPuntos.Add(P)
             Next
             If Renum Then PB.Numero = NC + I1
             CP1.Add(PB)
@@ -497,7 +497,7 @@ Partial Public Class Animador3D
                 P.Y = PD.Y + iy3 * I
                 P.Z = PD.Z + IZ3 * I
                 CP3.Add(P)
-                Cole.Add(P)
+                NuevosPuntos.Add(P)
             Next
             CP3.Add(PC)
 
@@ -529,7 +529,7 @@ Partial Public Class Animador3D
                     P.Z = CP1(I).Z + IZ2 * J
                     If Renum Then P.Numero = NINICIAL + IN1
                     If Renum Then IN1 += 1
-                    Cole.Add(P)
+                    NuevosPuntos.Add(P)
                     CP2.Add(P)
                 Next
                 If Renum Then CP3(I).Numero = NINICIAL + IN1
@@ -544,17 +544,17 @@ Partial Public Class Animador3D
             For I As Integer = 0 To CA.Count - 1
                 CP2 = CA(I)
                 For J As Integer = 0 To CP2.Count - 2
-                    Colvin.Add(New Vinculo(CP2(J), CP2(J + 1)))
+                    NuevosVinculos.Add(New Vinculo(CP2(J), CP2(J + 1)))
                 Next
             Next
             For I As Integer = 0 To CA.Count - 2
                 CP2 = CA(I)
                 Dim CP2SIG As ColeccionDePuntos = CA(I + 1)
                 For J As Integer = 0 To CP2.Count - 1
-                    Colvin.Add(New Vinculo(CP2(J), CP2SIG(J)))
+                    NuevosVinculos.Add(New Vinculo(CP2(J), CP2SIG(J)))
                 Next
             Next
-            Figura.AgregarMuchosPuntos(Cole, Colvin)
+            Figura.AgregarMuchosPuntos(NuevosPuntos, NuevosVinculos)
 
             Cursor = Cu
             EndUpdate()
@@ -595,8 +595,8 @@ Partial Public Class Animador3D
             Return _ModoOperacion
         End Get
         Set(ByVal value As EnuModoOperacion)
-            Dim Canbio As Boolean = Not value = _ModoOperacion
-            If Canbio Then
+            Dim Cambio As Boolean = Not value = _ModoOperacion
+            If Cambio Then
                 ' A started numbering is committed before the mode changes. Entering Numerar again
                 ' resets all pending numbers, so skipping this would lose them.
                 If _ModoOperacion = EnuModoOperacion.Numerar And V2_NumeracionComenzada Then

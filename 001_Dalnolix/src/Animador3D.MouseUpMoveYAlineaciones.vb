@@ -565,9 +565,9 @@ Inherits GraficadorBase
         Dim Punto As New Punto
         ' The result is clamped to -10000..10000 and then rounded, so axis snapping always yields
         ' whole coordinates.
-        Punto.X = Min(10000, (Max(-10000, (P.Punto.X + FactorP*kx/((Vista.SemiEjeMenor*Vista.ZoomX/50000))))))
-        Punto.Y = Min(10000, (Max(-10000, (P.Punto.Y + FactorP*ky/((Vista.SemiEjeMenor*Vista.ZoomY/50000))))))
-        Punto.Z = Min(10000, (Max(-10000, (P.Punto.Z + FactorP*kz/((Vista.SemiEjeMenor*Vista.ZoomZ/50000))))))
+        Punto.X = Min(PARAMETROS.MAXIMUM_VALUE_PUNTOS, (Max(-PARAMETROS.MAXIMUM_VALUE_PUNTOS, (P.Punto.X + FactorP*kx/((Vista.SemiEjeMenor*Vista.ZoomX/PARAMETROS.AMP_EST_MAX))))))
+        Punto.Y = Min(PARAMETROS.MAXIMUM_VALUE_PUNTOS, (Max(-PARAMETROS.MAXIMUM_VALUE_PUNTOS, (P.Punto.Y + FactorP*ky/((Vista.SemiEjeMenor*Vista.ZoomY/PARAMETROS.AMP_EST_MAX))))))
+        Punto.Z = Min(PARAMETROS.MAXIMUM_VALUE_PUNTOS, (Max(-PARAMETROS.MAXIMUM_VALUE_PUNTOS, (P.Punto.Z + FactorP*kz/((Vista.SemiEjeMenor*Vista.ZoomZ/PARAMETROS.AMP_EST_MAX))))))
         Punto.X = Math.Round(Punto.X)
         Punto.Y = Math.Round(Punto.Y)
         Punto.Z = Math.Round(Punto.Z)

@@ -108,8 +108,7 @@ Partial Friend Class ClsPuntoPantalla
     ''' rather than this one's.
     ''' </summary>
     Public Function Clone() As ClsPuntoPantalla
-        Dim Cp As New ClsPuntoPantalla(Me.Punto.Clone, Me.Vista)
-        Return Cp
+        Return New ClsPuntoPantalla(Me.Punto.Clone, Me.Vista)
     End Function
 #End Region
 
@@ -141,14 +140,14 @@ Partial Friend Class ClsPuntoPantalla
     Public ReadOnly Property Circulo() As RectangleF 'especificar que el círculo comienza a una distancia de 2.5 del PuntoEstatico
         Get
             ' Centred on PuntoEstatico: with DIAM 5 the box starts 2.5 left and up and is 5 by 5.
-            Return New RectangleF(Me._PuntoEst.X - (CSng(PARAMETROS.DIAM / 2)), Me._PuntoEst.Y - (CSng(PARAMETROS.DIAM / 2)), CSng(PARAMETROS.DIAM), CSng(PARAMETROS.DIAM))
+            Return New RectangleF(Me._PuntoEst.X - (CSng(PARAMETROS.DIAM / 2)), Me._PuntoEst.Y - (CSng(PARAMETROS.DIAM / 2)), PARAMETROS.DIAM, PARAMETROS.DIAM)
         End Get
     End Property
     Public ReadOnly Property CirculoSeleccionado() As RectangleF 'especificar que el círculo comienza a una distancia de 5 del PuntoEstatico
         Get
             ' Centred the same way: with DISTANCIA_PUNTO_DIBUJO 10 the offset is 5 and the box is
             ' 10 by 10.
-            Return New RectangleF(Me._PuntoEst.X - (CSng(PARAMETROS.DISTANCIA_PUNTO_DIBUJO / 2)), Me._PuntoEst.Y - (CSng(PARAMETROS.DISTANCIA_PUNTO_DIBUJO / 2)), CSng(PARAMETROS.DISTANCIA_PUNTO_DIBUJO), CSng(PARAMETROS.DISTANCIA_PUNTO_DIBUJO))
+            Return New RectangleF(Me._PuntoEst.X - (CSng(PARAMETROS.DISTANCIA_PUNTO_DIBUJO / 2)), Me._PuntoEst.Y - (CSng(PARAMETROS.DISTANCIA_PUNTO_DIBUJO / 2)), PARAMETROS.DISTANCIA_PUNTO_DIBUJO, PARAMETROS.DISTANCIA_PUNTO_DIBUJO)
         End Get
     End Property
     Public ReadOnly Property PuntoSentidoX() As PointF
@@ -196,11 +195,11 @@ Partial Friend Class ClsPuntoPantalla
         ' not change with zoom. A direction without a measurement keeps its previous value, which
         ' is (0,0) until first set.
         If Me.P.HayMedX Then _
-            Me._PuntoSenX = Transforma.Proyectar((Me.P.X - Me.Vista.CamaraX) * Me.Vista.SemiEjeMenor * Me.Vista.ZoomX / PARAMETROS.AMP_EST_MAX + CSng(PARAMETROS.LARGO_SENTIDO * Me.P.SentidoX), (Me.P.Y - Me.Vista.CamaraY) * Me.Vista.SemiEjeMenor * Me.Vista.ZoomY / PARAMETROS.AMP_EST_MAX, (Me.P.Z - Me.Vista.CamaraZ) * Me.Vista.SemiEjeMenor * Me.Vista.ZoomZ / PARAMETROS.AMP_EST_MAX, Me.Vista)
+            Me._PuntoSenX = Transforma.Proyectar((Me.P.X - Me.Vista.CamaraX) * Me.Vista.SemiEjeMenor * Me.Vista.ZoomX / PARAMETROS.AMP_EST_MAX + PARAMETROS.LARGO_SENTIDO * Me.P.SentidoX, (Me.P.Y - Me.Vista.CamaraY) * Me.Vista.SemiEjeMenor * Me.Vista.ZoomY / PARAMETROS.AMP_EST_MAX, (Me.P.Z - Me.Vista.CamaraZ) * Me.Vista.SemiEjeMenor * Me.Vista.ZoomZ / PARAMETROS.AMP_EST_MAX, Me.Vista)
         If Me.P.HayMedY Then _
-            Me._PuntoSenY = Transforma.Proyectar((Me.P.X - Me.Vista.CamaraX) * Me.Vista.SemiEjeMenor * Me.Vista.ZoomX / PARAMETROS.AMP_EST_MAX, (Me.P.Y - Me.Vista.CamaraY) * Me.Vista.SemiEjeMenor * Me.Vista.ZoomY / PARAMETROS.AMP_EST_MAX + CSng(PARAMETROS.LARGO_SENTIDO * Me.P.SentidoY), (Me.P.Z - Me.Vista.CamaraZ) * Me.Vista.SemiEjeMenor * Me.Vista.ZoomZ / PARAMETROS.AMP_EST_MAX, Me.Vista)
+            Me._PuntoSenY = Transforma.Proyectar((Me.P.X - Me.Vista.CamaraX) * Me.Vista.SemiEjeMenor * Me.Vista.ZoomX / PARAMETROS.AMP_EST_MAX, (Me.P.Y - Me.Vista.CamaraY) * Me.Vista.SemiEjeMenor * Me.Vista.ZoomY / PARAMETROS.AMP_EST_MAX + PARAMETROS.LARGO_SENTIDO * Me.P.SentidoY, (Me.P.Z - Me.Vista.CamaraZ) * Me.Vista.SemiEjeMenor * Me.Vista.ZoomZ / PARAMETROS.AMP_EST_MAX, Me.Vista)
         If Me.P.HayMedZ Then _
-            Me._PuntoSenZ = Transforma.Proyectar((Me.P.X - Me.Vista.CamaraX) * Me.Vista.SemiEjeMenor * Me.Vista.ZoomX / PARAMETROS.AMP_EST_MAX, (Me.P.Y - Me.Vista.CamaraY) * Me.Vista.SemiEjeMenor * Me.Vista.ZoomY / PARAMETROS.AMP_EST_MAX, (Me.P.Z - Me.Vista.CamaraZ) * Me.Vista.SemiEjeMenor * Me.Vista.ZoomZ / PARAMETROS.AMP_EST_MAX + CSng(PARAMETROS.LARGO_SENTIDO * Me.P.SentidoZ), Me.Vista)
+            Me._PuntoSenZ = Transforma.Proyectar((Me.P.X - Me.Vista.CamaraX) * Me.Vista.SemiEjeMenor * Me.Vista.ZoomX / PARAMETROS.AMP_EST_MAX, (Me.P.Y - Me.Vista.CamaraY) * Me.Vista.SemiEjeMenor * Me.Vista.ZoomY / PARAMETROS.AMP_EST_MAX, (Me.P.Z - Me.Vista.CamaraZ) * Me.Vista.SemiEjeMenor * Me.Vista.ZoomZ / PARAMETROS.AMP_EST_MAX + PARAMETROS.LARGO_SENTIDO * Me.P.SentidoZ, Me.Vista)
     End Sub
 #End Region
 

@@ -62,8 +62,7 @@ Partial Friend Class ConfigVista
     ''' same handlers as the original.
     ''' </summary>
     Public Function Clone() As ConfigVista
-        Dim cv = DirectCast(Me.MemberwiseClone, ConfigVista)
-        Return cv
+        Return DirectCast(Me.MemberwiseClone, ConfigVista)
     End Function
 
     ''' <summary>
@@ -312,9 +311,9 @@ Partial Friend Class ConfigVista
             Return _OffsetX
         End Get
         Set(ByVal Value As Integer)
-            ' Clamped to -1000..MAX_OFFSET. No event is raised, so listeners are not told of
+            ' Clamped to -MAX_OFFSET..MAX_OFFSET. No event is raised, so listeners are not told of
             ' offset changes.
-            _OffsetX = Math.Max(-1000, Math.Min(Value, MAX_OFFSET))
+            _OffsetX = Math.Max(-MAX_OFFSET, Math.Min(Value, MAX_OFFSET))
 
         End Set
     End Property
@@ -324,7 +323,7 @@ Partial Friend Class ConfigVista
             Return _OffsetY
         End Get
         Set(ByVal Value As Integer)
-            _OffsetY = Math.Max(-1000, Math.Min(Value, MAX_OFFSET))
+            _OffsetY = Math.Max(-MAX_OFFSET, Math.Min(Value, MAX_OFFSET))
 
         End Set
     End Property
@@ -409,7 +408,7 @@ Partial Friend Class ConfigVista
         ' Each axis term is -Camara * SemiEjeMenor * Zoom / 50000. For example, CamaraX=10,
         ' SemiEjeMenor=300 and ZoomX=100 give -10*300*100/50000 = -6. Changing the 50000 divisor
         ' rescales how far the camera moves the centre.
-        _CentroPantalla = Transforma.Proyectar(-CamaraX * SemiEjeMenor * ZoomX / 50000.0F, -CamaraY * SemiEjeMenor * ZoomY / 50000.0F, -CamaraZ * SemiEjeMenor * ZoomZ / 50000.0F, Me)
+        _CentroPantalla = Transforma.Proyectar(-CamaraX * SemiEjeMenor * ZoomX / PARAMETROS.AMP_EST_MAX, -CamaraY * SemiEjeMenor * ZoomY / PARAMETROS.AMP_EST_MAX, -CamaraZ * SemiEjeMenor * ZoomZ / PARAMETROS.AMP_EST_MAX, Me)
 
     End Sub
 End Class

@@ -706,14 +706,14 @@ Friend Class FiguraODSPresentacion
             ' because the projection scales by SemiEjeMenor * Zoom / 50000. For example, input 250
             ' gives Zoom 200, and the factor becomes SemiEjeMenor / 250. The result is kept within
             ' 1..10000.
-            Dim Zoom As Single = Math.Max(Math.Min(50000 / (input), 10000), 1)
+            Dim Zoom As Single = Math.Max(Math.Min(PARAMETROS.AMP_EST_MAX / (input), 10000), 1)
             Dim yMin As Single = 100000
             Dim yMax As Single = -100000
             Dim xMin As Single = 100000
             Dim xMax As Single = -100000
             Dim Entra As Boolean = True
             For Each P As Punto In Puntos
-                Dim tP As PointF = Transforma.Proyectar((P.X - Vista.CamaraX) * Vista.SemiEjeMenor * Zoom / 50000, (P.Y - Vista.CamaraY) * Vista.SemiEjeMenor * Zoom / 50000, (P.Z - Vista.CamaraZ) * Vista.SemiEjeMenor * Zoom / 50000, Vista)
+                Dim tP As PointF = Transforma.Proyectar((P.X - Vista.CamaraX) * Vista.SemiEjeMenor * Zoom / PARAMETROS.AMP_EST_MAX, (P.Y - Vista.CamaraY) * Vista.SemiEjeMenor * Zoom / PARAMETROS.AMP_EST_MAX, (P.Z - Vista.CamaraZ) * Vista.SemiEjeMenor * Zoom / PARAMETROS.AMP_EST_MAX, Vista)
                 tP.X = tP.X + CentroX
                 ' Screen Y grows downward, so the projected Y is subtracted from the centre.
                 tP.Y = CentroY - tP.Y
@@ -752,13 +752,13 @@ Friend Class FiguraODSPresentacion
                         ZoomSQ = 10000
                         Exit While
                     End If
-                    Dim px As PointF = Transforma.Proyectar((PuntoSuperior.X - Vista.CamaraX) * Vista.SemiEjeMenor * Zoom / 50000, (PuntoSuperior.Y - Vista.CamaraY) * Vista.SemiEjeMenor * Zoom / 50000, (PuntoSuperior.Z - Vista.CamaraZ) * Vista.SemiEjeMenor * Zoom / 50000, Vista)
+                    Dim px As PointF = Transforma.Proyectar((PuntoSuperior.X - Vista.CamaraX) * Vista.SemiEjeMenor * Zoom / PARAMETROS.AMP_EST_MAX, (PuntoSuperior.Y - Vista.CamaraY) * Vista.SemiEjeMenor * Zoom / PARAMETROS.AMP_EST_MAX, (PuntoSuperior.Z - Vista.CamaraZ) * Vista.SemiEjeMenor * Zoom / PARAMETROS.AMP_EST_MAX, Vista)
                     Entra = Entra And R.Contains(CentroX + px.X, CentroY - px.Y)
-                    px = Transforma.Proyectar((PuntoInferior.X - Vista.CamaraX) * Vista.SemiEjeMenor * Zoom / 50000, (PuntoInferior.Y - Vista.CamaraY) * Vista.SemiEjeMenor * Zoom / 50000, (PuntoInferior.Z - Vista.CamaraZ) * Vista.SemiEjeMenor * Zoom / 50000, Vista)
+                    px = Transforma.Proyectar((PuntoInferior.X - Vista.CamaraX) * Vista.SemiEjeMenor * Zoom / PARAMETROS.AMP_EST_MAX, (PuntoInferior.Y - Vista.CamaraY) * Vista.SemiEjeMenor * Zoom / PARAMETROS.AMP_EST_MAX, (PuntoInferior.Z - Vista.CamaraZ) * Vista.SemiEjeMenor * Zoom / PARAMETROS.AMP_EST_MAX, Vista)
                     Entra = Entra And R.Contains(CentroX + px.X, CentroY - px.Y)
-                    px = Transforma.Proyectar((PuntoDerecha.X - Vista.CamaraX) * Vista.SemiEjeMenor * Zoom / 50000, (PuntoDerecha.Y - Vista.CamaraY) * Vista.SemiEjeMenor * Zoom / 50000, (PuntoDerecha.Z - Vista.CamaraZ) * Vista.SemiEjeMenor * Zoom / 50000, Vista)
+                    px = Transforma.Proyectar((PuntoDerecha.X - Vista.CamaraX) * Vista.SemiEjeMenor * Zoom / PARAMETROS.AMP_EST_MAX, (PuntoDerecha.Y - Vista.CamaraY) * Vista.SemiEjeMenor * Zoom / PARAMETROS.AMP_EST_MAX, (PuntoDerecha.Z - Vista.CamaraZ) * Vista.SemiEjeMenor * Zoom / PARAMETROS.AMP_EST_MAX, Vista)
                     Entra = Entra And R.Contains(CentroX + px.X, CentroY - px.Y)
-                    px = Transforma.Proyectar((PuntoIzquierda.X - Vista.CamaraX) * Vista.SemiEjeMenor * Zoom / 50000, (PuntoIzquierda.Y - Vista.CamaraY) * Vista.SemiEjeMenor * Zoom / 50000, (PuntoIzquierda.Z - Vista.CamaraZ) * Vista.SemiEjeMenor * Zoom / 50000, Vista)
+                    px = Transforma.Proyectar((PuntoIzquierda.X - Vista.CamaraX) * Vista.SemiEjeMenor * Zoom / PARAMETROS.AMP_EST_MAX, (PuntoIzquierda.Y - Vista.CamaraY) * Vista.SemiEjeMenor * Zoom / PARAMETROS.AMP_EST_MAX, (PuntoIzquierda.Z - Vista.CamaraZ) * Vista.SemiEjeMenor * Zoom / PARAMETROS.AMP_EST_MAX, Vista)
                     Entra = Entra And R.Contains(CentroX + px.X, CentroY - px.Y)
                 End While
                 Vista.ZoomX = Math.Max(Math.Min(ZoomSQ * 0.95, 10000), 1)
@@ -774,13 +774,13 @@ Friend Class FiguraODSPresentacion
                         Exit While
                     End If
                     Entra = True
-                    Dim px As PointF = Transforma.Proyectar((PuntoSuperior.X - Vista.CamaraX) * Vista.SemiEjeMenor * Zoom / 50000, (PuntoSuperior.Y - Vista.CamaraY) * Vista.SemiEjeMenor * Zoom / 50000, (PuntoSuperior.Z - Vista.CamaraZ) * Vista.SemiEjeMenor * Zoom / 50000, Vista)
+                    Dim px As PointF = Transforma.Proyectar((PuntoSuperior.X - Vista.CamaraX) * Vista.SemiEjeMenor * Zoom / PARAMETROS.AMP_EST_MAX, (PuntoSuperior.Y - Vista.CamaraY) * Vista.SemiEjeMenor * Zoom / PARAMETROS.AMP_EST_MAX, (PuntoSuperior.Z - Vista.CamaraZ) * Vista.SemiEjeMenor * Zoom / PARAMETROS.AMP_EST_MAX, Vista)
                     Entra = Entra And R.Contains(CentroX + px.X, CentroY - px.Y)
-                    px = Transforma.Proyectar((PuntoInferior.X - Vista.CamaraX) * Vista.SemiEjeMenor * Zoom / 50000, (PuntoInferior.Y - Vista.CamaraY) * Vista.SemiEjeMenor * Zoom / 50000, (PuntoInferior.Z - Vista.CamaraZ) * Vista.SemiEjeMenor * Zoom / 50000, Vista)
+                    px = Transforma.Proyectar((PuntoInferior.X - Vista.CamaraX) * Vista.SemiEjeMenor * Zoom / PARAMETROS.AMP_EST_MAX, (PuntoInferior.Y - Vista.CamaraY) * Vista.SemiEjeMenor * Zoom / PARAMETROS.AMP_EST_MAX, (PuntoInferior.Z - Vista.CamaraZ) * Vista.SemiEjeMenor * Zoom / PARAMETROS.AMP_EST_MAX, Vista)
                     Entra = Entra And R.Contains(CentroX + px.X, CentroY - px.Y)
-                    px = Transforma.Proyectar((PuntoDerecha.X - Vista.CamaraX) * Vista.SemiEjeMenor * Zoom / 50000, (PuntoDerecha.Y - Vista.CamaraY) * Vista.SemiEjeMenor * Zoom / 50000, (PuntoDerecha.Z - Vista.CamaraZ) * Vista.SemiEjeMenor * Zoom / 50000, Vista)
+                    px = Transforma.Proyectar((PuntoDerecha.X - Vista.CamaraX) * Vista.SemiEjeMenor * Zoom / PARAMETROS.AMP_EST_MAX, (PuntoDerecha.Y - Vista.CamaraY) * Vista.SemiEjeMenor * Zoom / PARAMETROS.AMP_EST_MAX, (PuntoDerecha.Z - Vista.CamaraZ) * Vista.SemiEjeMenor * Zoom / PARAMETROS.AMP_EST_MAX, Vista)
                     Entra = Entra And R.Contains(CentroX + px.X, CentroY - px.Y)
-                    px = Transforma.Proyectar((PuntoIzquierda.X - Vista.CamaraX) * Vista.SemiEjeMenor * Zoom / 50000, (PuntoIzquierda.Y - Vista.CamaraY) * Vista.SemiEjeMenor * Zoom / 50000, (PuntoIzquierda.Z - Vista.CamaraZ) * Vista.SemiEjeMenor * Zoom / 50000, Vista)
+                    px = Transforma.Proyectar((PuntoIzquierda.X - Vista.CamaraX) * Vista.SemiEjeMenor * Zoom / PARAMETROS.AMP_EST_MAX, (PuntoIzquierda.Y - Vista.CamaraY) * Vista.SemiEjeMenor * Zoom / PARAMETROS.AMP_EST_MAX, (PuntoIzquierda.Z - Vista.CamaraZ) * Vista.SemiEjeMenor * Zoom / PARAMETROS.AMP_EST_MAX, Vista)
                     Entra = Entra And R.Contains(CentroX + px.X, CentroY - px.Y)
 
                     Vista.ZoomX = Math.Max(Math.Min(Zoom * 0.95, 10000), 1)

@@ -30,7 +30,7 @@ Partial Public Class FormGenerandoVideo
                 Opciones.dwKeyFrameEvery = CUInt(dwKeyFrameEvery)
                 Opciones.dwQuality = CUInt(dwQuality)
                 Opciones.dwFlags = CUInt(AVICOMPRESSF_KEYFRAMES Or AVICOMPRESSF_VALID)
-                If Avi.AVIMakeCompressedStream(StremCompress, aviStream, Opciones, 0) <> 0 Then Return EnumResultado.ErrorCodec
+                If Avi.AVIMakeCompressedStream(StreamCompress, aviStream, Opciones, 0) <> 0 Then Return EnumResultado.ErrorCodec
 
                 Dim Formato As New Avi.BITMAPINFOHEADERstruc
                 Formato.biSize = CUInt(Runtime.InteropServices.Marshal.SizeOf(Formato))
@@ -39,7 +39,7 @@ Partial Public Class FormGenerandoVideo
                 Formato.biPlanes = 1
                 Formato.biBitCount = 24
                 Formato.biSizeImage = stride * heightU
-                If Avi.AVIStreamSetFormat(StremCompress, 0, Formato, CInt(Formato.biSize)) <> 0 Then Return EnumResultado.ErrorDesconocido
+                If Avi.AVIStreamSetFormat(StreamCompress, 0, Formato, CInt(Formato.biSize)) <> 0 Then Return EnumResultado.ErrorDesconocido
 
                 Return EnumResultado.Ok
             Catch ex As Exception

@@ -90,7 +90,7 @@ Public Class FormGenerandoVideo
     Partial Private Class ClsCreator
         Private aviFile As IntPtr = Nothing
         Private aviStream As IntPtr = Nothing
-        Private StremCompress As IntPtr = Nothing
+        Private StreamCompress As IntPtr = Nothing
         Private frameRate As UInteger = Nothing
         Private countFrames As Integer = Nothing
         Private stride As UInteger = Nothing
@@ -226,9 +226,9 @@ Public Class FormGenerandoVideo
             Try
                 ' The compressed stream is released before the stream it wraps, and the file last.
                 ' Each handle is zeroed so a second call skips it.
-                If Me.StremCompress <> IntPtr.Zero Then
-                    Avi.AVIStreamRelease(Me.StremCompress)
-                    Me.StremCompress = IntPtr.Zero
+                If Me.StreamCompress <> IntPtr.Zero Then
+                    Avi.AVIStreamRelease(Me.StreamCompress)
+                    Me.StreamCompress = IntPtr.Zero
                 End If
                 If Me.aviStream <> IntPtr.Zero Then
                     Avi.AVIStreamRelease(Me.aviStream)
@@ -276,9 +276,9 @@ Public Class FormGenerandoVideo
 
             ' Only the first frame written after OpenAVI carries AVIIF_KEYFRAME.
             If KeyFrameCreado Then
-                lRes = Avi.AVIStreamWrite(StremCompress, countFrames, 1, bmData.Scan0, stride * TamañoCuadro.Height, 0, 0, 0)
+                lRes = Avi.AVIStreamWrite(StreamCompress, countFrames, 1, bmData.Scan0, stride * TamañoCuadro.Height, 0, 0, 0)
             Else
-                lRes = Avi.AVIStreamWrite(StremCompress, countFrames, 1, bmData.Scan0, stride * TamañoCuadro.Height, AVIIF_KEYFRAME, 0, 0)
+                lRes = Avi.AVIStreamWrite(StreamCompress, countFrames, 1, bmData.Scan0, stride * TamañoCuadro.Height, AVIIF_KEYFRAME, 0, 0)
                 KeyFrameCreado = True
             End If
 

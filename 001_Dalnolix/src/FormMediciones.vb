@@ -51,9 +51,9 @@ Public Class FormMediciones
         ' LVI_Selected is never Nothing here because the Eliminar and Propiedades buttons and menu
         ' items are enabled only after MouseDown finds an item. Every row is a LviMed, so the cast
         ' holds.
-        Dim LOStarget As MedicionODS = DirectCast(LVI_Selected, LviMed).Medicion
-        If MsgBox("Esta seguro que desea eliminar la medición """ + LOStarget.Nombre + " """, MsgBoxStyle.YesNo, "MAINTraq ODS") = MsgBoxResult.Yes Then
-            MedicionesODS.Remove(LOStarget)
+        Dim Medicion As MedicionODS = DirectCast(LVI_Selected, LviMed).Medicion
+        If MsgBox("Esta seguro que desea eliminar la medición """ + Medicion.Nombre + " """, MsgBoxStyle.YesNo, "MAINTraq ODS") = MsgBoxResult.Yes Then
+            MedicionesODS.Remove(Medicion)
             LV_Mediciones.Items.Remove(LVI_Selected)
             ' Clearing the selection and disabling the actions keeps them from acting on the
             ' removed item until MouseDown picks another.
@@ -65,18 +65,18 @@ Public Class FormMediciones
         End If
     End Sub
     Private Sub B_Propiedades_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles B_Propiedades.Click, CM_Propiedades.Click
-        Dim LOStarget As MedicionODS = DirectCast(LVI_Selected, LviMed).Medicion
-        Dim FormLOStarget As New FormPropMedicion(LOStarget)
-        FormLOStarget.ShowDialog()
+        Dim Medicion As MedicionODS = DirectCast(LVI_Selected, LviMed).Medicion
+        Dim FormPropiedades As New FormPropMedicion(Medicion)
+        FormPropiedades.ShowDialog()
         LVI_Selected.Selected = True
     End Sub
 
     Private Sub LV_Mediciones_MouseDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles LV_Mediciones.MouseDoubleClick
         LVI_Selected = LV_Mediciones.GetItemAt(e.Location.X, e.Location.Y)
         If Not LVI_Selected Is Nothing Then
-            Dim LOStarget As MedicionODS = DirectCast(LVI_Selected, LviMed).Medicion
-            Dim FormLOStarget As New FormPropMedicion(LOStarget)
-            FormLOStarget.ShowDialog()
+            Dim Medicion As MedicionODS = DirectCast(LVI_Selected, LviMed).Medicion
+            Dim FormPropiedades As New FormPropMedicion(Medicion)
+            FormPropiedades.ShowDialog()
             LVI_Selected.Selected = True
         End If
     End Sub
@@ -109,9 +109,9 @@ Public Class FormMediciones
 
         ' Agregue cualquier inicialización después de la llamada a InitializeComponent().
         MedicionesODS = Mediciones
-        Dim LOSmed As MedicionODS
-        For Each LOSmed In MedicionesODS
-            LV_Mediciones.Items.Add(New LviMed(LOSmed))
+        Dim Medicion As MedicionODS
+        For Each Medicion In MedicionesODS
+            LV_Mediciones.Items.Add(New LviMed(Medicion))
         Next
     End Sub
 
