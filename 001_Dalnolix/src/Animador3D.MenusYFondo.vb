@@ -273,12 +273,12 @@ Partial Public Class Animador3D
 
                 ' At full opacity the copy is drawn unchanged.
                 If TransImg < 1 Then
-                    Dim n2, m2 As Integer
+                    Dim Columna, Fila As Integer
                     Dim ValB, ValG, ValR As Integer
                     Dim C As Color
-                    For n2 = 0 To V2_ImagenSinAlfa.Width - 1
-                        For m2 = 0 To V2_ImagenSinAlfa.Height - 1
-                            C = V2_ImagenSinAlfa.GetPixel(n2, m2)
+                    For Columna = 0 To V2_ImagenSinAlfa.Width - 1
+                        For Fila = 0 To V2_ImagenSinAlfa.Height - 1
+                            C = V2_ImagenSinAlfa.GetPixel(Columna, Fila)
                             ' Each channel mixes the image with the background. For example,
                             ' TransImg 0.25, C.R 200 and background 255 give 0.25*200 + 0.75*255 =
                             ' 241.25, stored as 241.
@@ -289,7 +289,7 @@ Partial Public Class Animador3D
                             If ValG > 255 Then ValG = 255
                             If ValB > 255 Then ValB = 255
 
-                            V2_ImagenSinAlfa.SetPixel(n2, m2, Color.FromArgb(ValR, ValG, ValB))
+                            V2_ImagenSinAlfa.SetPixel(Columna, Fila, Color.FromArgb(ValR, ValG, ValB))
                         Next
                     Next
                 End If

@@ -137,7 +137,7 @@ Friend Class FiguraODSPresentacion
         End Get
     End Property
 #End Region
-#Region "Pucblic functions"
+#Region "Public functions"
     ''' <summary>
     ''' The static fit (positions) and the dynamic fit (amplitudes) run inside one
     ''' BeginUpdate/EndUpdate bracket.

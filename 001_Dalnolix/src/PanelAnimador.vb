@@ -166,7 +166,7 @@ Public Class PanelAnimador
         ''' Removals run before additions, so a row only appears while its axis is measured. Rows
         ''' added here come after the existing rows until the next sort.
         ''' </summary>
-        Private Sub _Punto_OnSentidoChange(ByVal PP As ClsPuntoPantalla) Handles _PuntoPantalla.OnSentidoChange
+        Private Sub _PuntoPantalla_OnSentidoChange(ByVal PP As ClsPuntoPantalla) Handles _PuntoPantalla.OnSentidoChange
             If LV.Items.Contains(LVI_X) And PP.Punto.HayMedX = False Then
                 LV.Items.Remove(LVI_X)
             End If
@@ -376,7 +376,7 @@ Public Class PanelAnimador
         Implements IComparer
 
         Public Function Compare(ByVal x As Object, ByVal y As Object) As Integer Implements IComparer.Compare
-            Dim Med1 As LviMed, Med2 As LviMed, A As Integer
+            Dim Med1 As LviMed, Med2 As LviMed
             Med1 = CType(x, LviMed)
             Med2 = CType(y, LviMed)
             If Med1.Punto.Punto.Numero = Med2.Punto.Punto.Numero Then
@@ -389,7 +389,7 @@ Public Class PanelAnimador
             Else
                 Return -1
             End If
-            Return A
+            Return 0
         End Function
     End Class
 
@@ -571,16 +571,16 @@ Public Class PanelAnimador
     Private Sub TB_EstX_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TB_EstX.ValueChanged
         If CargandoValores Then Exit Sub
         Figura.Vista.BeginUpdate()
-        Dim x1 As Single, x2 As Single
-        x2 = CSng(Math.Min(Math.Max((10 ^ (((4 * TB_EstX.Value) / 100))), 1), 10000))
-        ' x1 is the new zoom divided by the old one. With the aspect ratio locked, the other axes
+        Dim Factor As Single, NuevoZoom As Single
+        NuevoZoom = CSng(Math.Min(Math.Max((10 ^ (((4 * TB_EstX.Value) / 100))), 1), 10000))
+        ' Factor is the new zoom divided by the old one. With the aspect ratio locked, the other axes
         ' are multiplied by it, so ZoomX 10→100 turns ZoomY 5 into 50. Clamping at 1 or 10000 can
         ' still break the ratio.
-        x1 = x2 / Figura.Vista.ZoomX 'ZoomAnterior
-        Figura.Vista.ZoomX = x2
+        Factor = NuevoZoom / Figura.Vista.ZoomX 'ZoomAnterior
+        Figura.Vista.ZoomX = NuevoZoom
         If CB_AspectoEstatico.Checked Then
-            Figura.Vista.ZoomY = Math.Min(Math.Max((Figura.Vista.ZoomY * x1), 1), 10000)
-            Figura.Vista.ZoomZ = Math.Min(Math.Max((Figura.Vista.ZoomZ * x1), 1), 10000)
+            Figura.Vista.ZoomY = Math.Min(Math.Max((Figura.Vista.ZoomY * Factor), 1), 10000)
+            Figura.Vista.ZoomZ = Math.Min(Math.Max((Figura.Vista.ZoomZ * Factor), 1), 10000)
         End If
         Figura.Vista.EndUpdate()
     End Sub
@@ -588,13 +588,13 @@ Public Class PanelAnimador
     Private Sub TB_EstY_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TB_EstY.ValueChanged
         If CargandoValores Then Exit Sub
         Figura.Vista.BeginUpdate()
-        Dim x1 As Single, x2 As Single
-        x2 = CSng(Math.Min(Math.Max((10 ^ (((4 * TB_EstY.Value) / 100))), 1), 10000))
-        x1 = x2 / Figura.Vista.ZoomY 'ZoomAnterior
-        Figura.Vista.ZoomY = x2
+        Dim Factor As Single, NuevoZoom As Single
+        NuevoZoom = CSng(Math.Min(Math.Max((10 ^ (((4 * TB_EstY.Value) / 100))), 1), 10000))
+        Factor = NuevoZoom / Figura.Vista.ZoomY 'ZoomAnterior
+        Figura.Vista.ZoomY = NuevoZoom
         If CB_AspectoEstatico.Checked Then
-            Figura.Vista.ZoomX = Math.Min(Math.Max((Figura.Vista.ZoomX * x1), 1), 10000)
-            Figura.Vista.ZoomZ = Math.Min(Math.Max((Figura.Vista.ZoomZ * x1), 1), 10000)
+            Figura.Vista.ZoomX = Math.Min(Math.Max((Figura.Vista.ZoomX * Factor), 1), 10000)
+            Figura.Vista.ZoomZ = Math.Min(Math.Max((Figura.Vista.ZoomZ * Factor), 1), 10000)
         End If
         Figura.Vista.EndUpdate()
     End Sub
@@ -602,13 +602,13 @@ Public Class PanelAnimador
     Private Sub TB_EstZ_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TB_EstZ.ValueChanged
         If CargandoValores Then Exit Sub
         Figura.Vista.BeginUpdate()
-        Dim x1 As Single, x2 As Single
-        x2 = CSng(Math.Min(Math.Max((10 ^ (((4 * TB_EstZ.Value) / 100))), 1), 10000))
-        x1 = x2 / Figura.Vista.ZoomZ 'ZoomAnterior
-        Figura.Vista.ZoomZ = x2
+        Dim Factor As Single, NuevoZoom As Single
+        NuevoZoom = CSng(Math.Min(Math.Max((10 ^ (((4 * TB_EstZ.Value) / 100))), 1), 10000))
+        Factor = NuevoZoom / Figura.Vista.ZoomZ 'ZoomAnterior
+        Figura.Vista.ZoomZ = NuevoZoom
         If CB_AspectoEstatico.Checked Then
-            Figura.Vista.ZoomY = Math.Min(Math.Max((Figura.Vista.ZoomY * x1), 1), 10000)
-            Figura.Vista.ZoomX = Math.Min(Math.Max((Figura.Vista.ZoomX * x1), 1), 10000)
+            Figura.Vista.ZoomY = Math.Min(Math.Max((Figura.Vista.ZoomY * Factor), 1), 10000)
+            Figura.Vista.ZoomX = Math.Min(Math.Max((Figura.Vista.ZoomX * Factor), 1), 10000)
         End If
         Figura.Vista.EndUpdate()
     End Sub
@@ -624,14 +624,14 @@ Public Class PanelAnimador
     Private Sub TB_DinX_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TB_DinX.ValueChanged
         If CargandoValores Then Exit Sub
         Figura.Vista.BeginUpdate()
-        Dim x1 As Single, x2 As Single
-        x2 = CSng(Math.Min(Math.Max(0.001 * ((10 ^ (((7 * TB_DinX.Value) / 100)))), 0.001), 10000))
-        x1 = x2 / Figura.Vista.ZoomDinamicoX 'ZoomAnterior
-        Figura.Vista.ZoomDinamicoX = x2
+        Dim Factor As Single, NuevoZoom As Single
+        NuevoZoom = CSng(Math.Min(Math.Max(0.001 * ((10 ^ (((7 * TB_DinX.Value) / 100)))), 0.001), 10000))
+        Factor = NuevoZoom / Figura.Vista.ZoomDinamicoX 'ZoomAnterior
+        Figura.Vista.ZoomDinamicoX = NuevoZoom
         ' Same ratio rule as the static zoom, clamped to the dynamic range 0.001..10000.
         If CB_AspectoDinamico.Checked Then
-            Figura.Vista.ZoomDinamicoY = (Math.Min(Math.Max((Figura.Vista.ZoomDinamicoY * x1), 0.001), 10000))
-            Figura.Vista.ZoomDinamicoZ = (Math.Min(Math.Max((Figura.Vista.ZoomDinamicoZ * x1), 0.001), 10000))
+            Figura.Vista.ZoomDinamicoY = (Math.Min(Math.Max((Figura.Vista.ZoomDinamicoY * Factor), 0.001), 10000))
+            Figura.Vista.ZoomDinamicoZ = (Math.Min(Math.Max((Figura.Vista.ZoomDinamicoZ * Factor), 0.001), 10000))
         End If
         Figura.Vista.EndUpdate()
     End Sub
@@ -639,13 +639,13 @@ Public Class PanelAnimador
     Private Sub TB_DinY_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TB_DinY.ValueChanged
         If CargandoValores Then Exit Sub
         Figura.Vista.BeginUpdate()
-        Dim x1 As Single, x2 As Single
-        x2 = CSng(Math.Min(Math.Max(0.001 * ((10 ^ (((7 * TB_DinY.Value) / 100)))), 0.001), 10000))
-        x1 = x2 / Figura.Vista.ZoomDinamicoY 'ZoomAnterior
-        Figura.Vista.ZoomDinamicoY = x2
+        Dim Factor As Single, NuevoZoom As Single
+        NuevoZoom = CSng(Math.Min(Math.Max(0.001 * ((10 ^ (((7 * TB_DinY.Value) / 100)))), 0.001), 10000))
+        Factor = NuevoZoom / Figura.Vista.ZoomDinamicoY 'ZoomAnterior
+        Figura.Vista.ZoomDinamicoY = NuevoZoom
         If CB_AspectoDinamico.Checked Then
-            Figura.Vista.ZoomDinamicoX = (Math.Min(Math.Max((Figura.Vista.ZoomDinamicoX * x1), 0.001), 10000))
-            Figura.Vista.ZoomDinamicoZ = (Math.Min(Math.Max((Figura.Vista.ZoomDinamicoZ * x1), 0.001), 10000))
+            Figura.Vista.ZoomDinamicoX = (Math.Min(Math.Max((Figura.Vista.ZoomDinamicoX * Factor), 0.001), 10000))
+            Figura.Vista.ZoomDinamicoZ = (Math.Min(Math.Max((Figura.Vista.ZoomDinamicoZ * Factor), 0.001), 10000))
         End If
         Figura.Vista.EndUpdate()
     End Sub
@@ -653,13 +653,13 @@ Public Class PanelAnimador
     Private Sub TB_DinZ_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TB_DinZ.ValueChanged
         If CargandoValores Then Exit Sub
         Figura.Vista.BeginUpdate()
-        Dim x1 As Single, x2 As Single
-        x2 = CSng(Math.Min(Math.Max(0.001 * ((10 ^ (((7 * TB_DinZ.Value) / 100)))), 0.001), 10000))
-        x1 = x2 / Figura.Vista.ZoomDinamicoZ 'ZoomAnterior
-        Figura.Vista.ZoomDinamicoZ = x2
+        Dim Factor As Single, NuevoZoom As Single
+        NuevoZoom = CSng(Math.Min(Math.Max(0.001 * ((10 ^ (((7 * TB_DinZ.Value) / 100)))), 0.001), 10000))
+        Factor = NuevoZoom / Figura.Vista.ZoomDinamicoZ 'ZoomAnterior
+        Figura.Vista.ZoomDinamicoZ = NuevoZoom
         If CB_AspectoDinamico.Checked Then
-            Figura.Vista.ZoomDinamicoX = (Math.Min(Math.Max((Figura.Vista.ZoomDinamicoX * x1), 0.001), 10000))
-            Figura.Vista.ZoomDinamicoY = (Math.Min(Math.Max((Figura.Vista.ZoomDinamicoY * x1), 0.001), 10000))
+            Figura.Vista.ZoomDinamicoX = (Math.Min(Math.Max((Figura.Vista.ZoomDinamicoX * Factor), 0.001), 10000))
+            Figura.Vista.ZoomDinamicoY = (Math.Min(Math.Max((Figura.Vista.ZoomDinamicoY * Factor), 0.001), 10000))
         End If
         Figura.Vista.EndUpdate()
     End Sub
