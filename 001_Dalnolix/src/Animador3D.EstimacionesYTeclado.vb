@@ -453,7 +453,7 @@ Partial Public Class Animador3D
             Actualizar()
         End If
 
-        If letra = Keys.R Then
+        If letra = LETRA_ROTAR Then
             ' Mode changes are refused while a move, selection, drawing, rotation or pan is under
             ' way. R and T also work during animation; S and D work only outside it.
             If V2_Moviendo Or V2_Seleccionando Or V2_Dibujando Or V2_Rotando Or V2_Desplazando Then
@@ -462,7 +462,7 @@ Partial Public Class Animador3D
             ModoOperacion = EnuModoOperacion.Rotar
         End If
 
-        If letra = Keys.T Then
+        If letra = LETRA_TRANSLADAR Then
             If V2_Moviendo Or V2_Seleccionando Or V2_Dibujando Or V2_Rotando Or V2_Desplazando Then
                 Return
             End If
@@ -471,19 +471,19 @@ Partial Public Class Animador3D
 
 
         If Not Animando Then
-            If letra = Keys.S Then
+            If letra = LETRA_SELECCIONAR Then
                 If V2_Moviendo Or V2_Seleccionando Or V2_Dibujando Or V2_Rotando Or V2_Desplazando Then
                     Return
                 End If
                 ModoOperacion = EnuModoOperacion.Seleccionar
             End If
-            If letra = Keys.D Then
+            If letra = LETRA_DIBUJAR Then
                 If V2_Moviendo Or V2_Seleccionando Or V2_Dibujando Or V2_Rotando Or V2_Desplazando Then
                     Return
                 End If
                 ModoOperacion = EnuModoOperacion.Dibujar
             End If
-            If letra = Keys.M Then
+            If letra = LETRA_MOVER Then
                 ModoOperacion = EnuModoOperacion.Mover
             End If
             If letra = Keys.Escape Then
@@ -601,15 +601,15 @@ Partial Public Class Animador3D
     End Sub
 
     Private Sub Animador3D_On_KeyUp(ByVal letra As System.Windows.Forms.Keys) Handles Me.On_KeyUp
-        If letra = Keys.D Then
+        If letra = LETRA_DIBUJAR Then
 
         End If
 
-        If letra = Keys.R Then
+        If letra = LETRA_ROTAR Then
 
         End If
 
-        If letra = Keys.M Then
+        If letra = LETRA_MOVER Then
 
         End If
 
