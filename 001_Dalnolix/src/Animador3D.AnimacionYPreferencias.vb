@@ -185,10 +185,7 @@ Partial Public Class Animador3D
     End Sub
 
     Public Sub CopiarGraficoJpeg()
-        Dim h As Single, w As Single
-        h = Height
-        w = Width
-        Dim bm As Bitmap = New Bitmap(CInt(w), CInt(h))
+        Dim bm As Bitmap = New Bitmap(Width, Height)
         Dim objGraphics As Graphics = Graphics.FromImage(bm)
         Dim bmNew As Bitmap
         Dim R As New RectangleF(0, 0, Width, Height)
@@ -210,12 +207,9 @@ Partial Public Class Animador3D
     End Sub
 
     Public Sub CopiarGraficoMetaFile()
-        Dim h As Single, w As Single
         Dim g1 As Graphics = CreateGraphics()
         Dim hdc As IntPtr = g1.GetHdc()
-        h = Height
-        w = Width
-        Dim mf As New Metafile(hdc, New Rectangle(0, 0, CInt(w), CInt(h)), _
+        Dim mf As New Metafile(hdc, New Rectangle(0, 0, Width, Height), _
         MetafileFrameUnit.Pixel)
         Dim g2 As Graphics = Graphics.FromImage(mf)
 

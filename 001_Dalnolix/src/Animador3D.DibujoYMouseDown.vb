@@ -295,7 +295,6 @@ Partial Public Class Animador3D
                     V2_PuntoRefParaMov = VinculoAlineado.PuntoMouse.Clone
                     V2_Moviendo = True
 
-                    Dim EntroAqui As Boolean = True
                     If V2_ShiftCtrltApretado = False Then
                         V2_PuntosSeleccionadosMovidos = New ArrayList
                         V2_PuntosSeleccionadosBackUp = New ArrayList

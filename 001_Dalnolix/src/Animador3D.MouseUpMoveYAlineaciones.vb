@@ -394,16 +394,16 @@ Inherits GraficadorBase
             ' 0.05 at Tita 90. The 0.05 floor keeps the drag from stalling where the cosine
             ' vanishes.
             Dim dTita As Single = (e.Y - V2_PosClicY)*(0.5*Abs(Cos(Vista.AnguloTita * Math.PI/180)) + 0.05)
-            Dim g As Integer
+            Dim GradosTita As Integer
             ' Rounded away from zero, so any vertical movement turns Tita by at least one degree.
             ' A dy of 1 at Tita 90 gives 0.05, which becomes 1.
             If dTita < 0 Then
-                g = Math.Floor(dTita)
+                GradosTita = Math.Floor(dTita)
             Else
-                g = Math.Ceiling(dTita)
+                GradosTita = Math.Ceiling(dTita)
             End If
             Vista.BeginUpdate()
-            Dim Tita As Single = Vista.AnguloTita + g
+            Dim Tita As Single = Vista.AnguloTita + GradosTita
             Dim Phi As Single = Vista.AnguloPhi
             ' VB Mod keeps the sign of the dividend, so -10 Mod 360 is -10. The add brings the
             ' angle into 0..359.
